@@ -2,7 +2,7 @@
 ''' Wrapper over CRIncome.rpt with seven sections and seven parameters. The accessors depend on that
 ''' layout keeping its current order.
 ''' </summary>
-Public Class CRIncome
+Public Class CRIncomes
     Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
 
     ''' <summary>
@@ -181,7 +181,7 @@ Public Class CachedCRIncome
     ''' caller of this method.
     ''' </summary>
     Public Overridable Function CreateReport() As CrystalDecisions.CrystalReports.Engine.ReportDocument Implements CrystalDecisions.ReportSource.ICachedReport.CreateReport
-        Dim rpt As New CRIncome
+        Dim rpt As New CRIncomes
         ' Copying Site keeps the report in the same container as this component.
         rpt.Site = Me.Site
         Return rpt

@@ -3,10 +3,6 @@ Imports System.Data.OleDb
 Partial Public Class dialogIssueVehicle
     Inherits System.Windows.Forms.Form
 
-    'Declare variables
-    'Current transaction vehicle and customer info
-    Dim strCustID, strCustName, strCustPhone, strStart, strEnd, strdlvPlace, strReturn2, strTax, _
-     strLTax, strTotal, strPriceInc, strDue As String
 
     'Current Customer
 

@@ -351,7 +351,7 @@ Public Class CustomerDetails
         messages(2) = "Data Saved Successfully..."
 
         Dim readResult As Integer = TextToResource.Read("Strings")
-        If File.Exists("Strings.Resources") Then
+        If File.Exists("Strings.resources") Then
             Dim r As ResourceReader
             r = New ResourceReader("Strings.resources")
             Dim CurrentEntry As DictionaryEntry

@@ -73,7 +73,7 @@ Partial Public Class FindCustomer
         Dim strKey As String
 
         ' Without the resource file, the designer captions stay as they are.
-        If System.IO.File.Exists("Strings.Resources") = True Then
+        If System.IO.File.Exists("Strings.resources") = True Then
             rd = New System.Resources.ResourceReader("Strings.resources")
             dicEnumerator = rd.GetEnumerator()
 

@@ -334,7 +334,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub miAbout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles miAbout.Click
-
+        MessageBox.Show(My.Application.Info.Title & " " & My.Application.Info.Version.ToString(), "About")
     End Sub
 
     Private Sub miTransactions_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles miTransactions.Click

@@ -154,7 +154,7 @@ Partial Public Class Form1
         Dim myent As DictionaryEntry
         Dim Left As String
         Dim files As String
-        If File.Exists("rptStrings.Resources") Then
+        If File.Exists("rptStrings.resources") Then
             Dim rr As ResourceReader = New ResourceReader("rptStrings.resources")
             Dim mos As IDictionaryEnumerator = rr.GetEnumerator()
             'enumerating resources'

@@ -63,7 +63,7 @@ Partial Public Class Form1
         Dim upKey As String
         ' Without the resource file, every control keeps its designer text and both arrays keep
         ' their defaults.
-        If System.IO.File.Exists(sFileName & ".Resources") Then
+        If System.IO.File.Exists(sFileName & ".resources") Then
 
             rStrings = New Resources.ResourceReader(sFileName & ".resources")
 

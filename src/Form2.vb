@@ -156,9 +156,8 @@ Partial Public Class Form2
 
         TextToResource.Read("rptStrings")
         ' The relative name is resolved against the current working directory, not the executable
-        ' folder used for the database. Windows file names are case-insensitive, so ".Resources"
-        ' here matches the ".resources" file opened below.
-        If IO.File.Exists("rptStrings.Resources") Then
+        ' folder used for the database.
+        If IO.File.Exists("rptStrings.resources") Then
             rsReader = New System.Resources.ResourceReader("rptStrings.resources")
             idenum = rsReader.GetEnumerator()
             Dim KeyName, KeyValue As String

@@ -15,7 +15,7 @@ Public Class Partner
         messages(2) = "Data Saved successfully..."
         messages(3) = "Record updated successfully..."
         Dim x As Int32 = TextToResource.Read("Strings")
-        If System.IO.File.Exists("Strings.Resources") Then
+        If System.IO.File.Exists("Strings.resources") Then
             Dim rr As System.Resources.ResourceReader
             Dim ds As System.Collections.DictionaryEntry
             Dim dss As System.Collections.IDictionaryEnumerator

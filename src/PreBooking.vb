@@ -780,7 +780,7 @@ Public Class PreBooking
         messages(13) = "Enter a valid Agreed Price per Day"
         strLang = "Strings"
         intSuccess = TextToResource.Read(strLang)
-        If Not System.IO.File.Exists("Strings.Resources") Then
+        If Not System.IO.File.Exists("Strings.resources") Then
 
             Exit Function
 

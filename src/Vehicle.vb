@@ -346,7 +346,7 @@ Public Class Vehicle
 
         rls = TextToResource.Read("Strings")
 
-        If System.IO.File.Exists("Strings.Resources") Then
+        If System.IO.File.Exists("Strings.resources") Then
             Dim resource As New System.Resources.ResourceReader("Strings.resources")
             Dim enumerator As IDictionaryEnumerator = resource.GetEnumerator()
 

@@ -135,13 +135,13 @@ Public Class connect
         Dim file As FileStream
         Dim strm As StreamReader
         Dim path As String = Application.ExecutablePath
-        Dim strArr As String() = Split(path, "\")
+        Dim strArr As String() = Split(path, IO.Path.DirectorySeparatorChar)
         Dim n As Integer
         path = Nothing
         ' n starts at 0 and stops before the last part, so the file name is dropped.
-        ' "C:\App\Rent.exe" gives "C:\App\".
+        ' "C:\App\Rent.exe" gives "C:\App\" on Windows, "/app/Rent.exe" gives "/app/" on Linux.
         For n = n To strArr.GetUpperBound(0) - 1
-            path += strArr(n) + "\"
+            path += strArr(n) + IO.Path.DirectorySeparatorChar
         Next
         dsnpath = path
         path += "dsn.txt"

@@ -206,7 +206,7 @@ Partial Public Class dialogIssueVehicle
         ' A relative file name resolves against the current working directory, not the application
         ' folder; without the file every caption keeps its designer text and messages stay in
         ' English.
-        If File.Exists("Strings.Resources") Then
+        If File.Exists("Strings.resources") Then
             Dim myResourceReader As New Resources.ResourceReader("Strings.resources")
             Dim myDictionaryEntry As System.Collections.DictionaryEntry
             Dim myEnumerator As System.Collections.IDictionaryEnumerator = myResourceReader.GetEnumerator

@@ -85,7 +85,7 @@ Partial Public Class dialogIssueVehicle
         intOK = TextToResource.Read("rptStrings")
         ' The file is looked up by a relative name, so it is resolved against the process's
         ' current directory. The check runs only after TextToResource.Read has been called.
-        If System.IO.File.Exists("rptStrings.Resources") = True Then
+        If System.IO.File.Exists("rptStrings.resources") = True Then
             Dim rr As System.Resources.ResourceReader = New System.Resources.ResourceReader("rptStrings.resources")
             Dim myEnumerator As System.Collections.IDictionaryEnumerator = rr.GetEnumerator()
             Dim de As System.Collections.DictionaryEntry

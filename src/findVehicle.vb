@@ -53,7 +53,7 @@ Partial Public Class findVehicle
         Dim keyupper As String ' Will hold the key
 
         ' Read resource only if file exists
-        If File.Exists("Strings.Resources") Then
+        If File.Exists("Strings.resources") Then
             reader = New ResourceReader("Strings.resources")
             enu = reader.GetEnumerator()
 

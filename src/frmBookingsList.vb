@@ -256,7 +256,7 @@ Partial Public Class frmBookingsList
         Dim intResult As Integer
         intResult = TextToResource.Read("rptStrings")
 
-        If File.Exists("rptStrings.Resources") Then
+        If File.Exists("rptStrings.resources") Then
 
             Dim rsReader As ResourceReader = New ResourceReader("rptStrings.resources")
             Dim idEnumerator As IDictionaryEnumerator = rsReader.GetEnumerator
@@ -464,7 +464,7 @@ Partial Public Class frmBookingsList
         Dim intResult As Integer
         intResult = TextToResource.Read("Strings")
 
-        If File.Exists("Strings.Resources") Then
+        If File.Exists("Strings.resources") Then
 
             Dim rsReader As ResourceReader = New ResourceReader("Strings.resources")
             Dim idEnumerator As IDictionaryEnumerator = rsReader.GetEnumerator

@@ -749,7 +749,7 @@ Partial Public Class frmConfiguration
 
         intResult = TextToResource.Read("strings")
 
-        If System.IO.File.Exists("Strings.Resources") Then
+        If System.IO.File.Exists("Strings.resources") Then
             Dim reader As New System.Resources.ResourceReader("Strings.resources") 'Read the resourceManager file
             Dim res As System.Collections.DictionaryEntry
             Dim dict As System.Collections.IDictionaryEnumerator

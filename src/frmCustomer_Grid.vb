@@ -373,7 +373,7 @@ Public Class frmCustomer_Grid
 
 
         Dim us As Integer = TextToResource.Read("Strings")
-        If System.IO.File.Exists("Strings.Resources") Then
+        If System.IO.File.Exists("Strings.resources") Then
             Dim reader As New System.Resources.ResourceReader("Strings.resources")
             Dim dicEntry As DictionaryEntry
             Dim dicEnum As System.Collections.IDictionaryEnumerator = reader.GetEnumerator

@@ -355,7 +355,7 @@ Public Class frmExpense
         messages(1) = "Data Saved Successfully..."
         Dim int1 As Integer = TextToResource.Read("Strings")
         Dim resEnum As IDictionaryEnumerator
-        If System.IO.File.Exists("Strings.Resources") Then
+        If System.IO.File.Exists("Strings.resources") Then
             Dim de As DictionaryEntry
             Dim str1 As String
             Dim rsxr As New Resources.ResourceReader("Strings.resources")

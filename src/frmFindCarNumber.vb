@@ -59,7 +59,7 @@ Public Class frmFindCarNumber
         Dim iReturn As Integer = TextToResource.Read("Strings")
         Dim resMan As System.Resources.ResourceReader
         ' Without the file, the designer captions stay.
-        If IO.File.Exists("Strings.Resources") Then
+        If IO.File.Exists("Strings.resources") Then
             resMan = New System.Resources.ResourceReader("Strings.resources")
             Dim dicEnum As System.Collections.IDictionaryEnumerator
             dicEnum = resMan.GetEnumerator

@@ -233,7 +233,7 @@ Public Class frmMiscTrans
         Dim readResult As Integer
         readResult = TextToResource.Read("Strings")
 
-        If System.IO.File.Exists("Strings.Resources") Then
+        If System.IO.File.Exists("Strings.resources") Then
             Dim entry As DictionaryEntry
             Dim resourceReader As New System.Resources.ResourceReader("Strings.resources")
             Dim dictEnum As System.Collections.IDictionaryEnumerator = resourceReader.GetEnumerator

@@ -433,7 +433,7 @@ Public Class frmPay
         Dim strKey As String
 
         intLangID = TextToResource.Read("Strings")
-        If System.IO.File.Exists("Strings.Resources") Then
+        If System.IO.File.Exists("Strings.resources") Then
             a_objReader = New System.Resources.ResourceReader("Strings.resources")
             a_objEnumerator = a_objReader.GetEnumerator
             For Each objEntry In a_objReader

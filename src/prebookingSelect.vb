@@ -27,7 +27,7 @@ Public Class prebookingSelect
         Dim rr As System.Resources.ResourceReader
 
         Flag = TextToResource.Read("Strings")
-        If System.IO.File.Exists("Strings.Resources") = True Then
+        If System.IO.File.Exists("Strings.resources") = True Then
             rr = New System.Resources.ResourceReader("Strings.resources")
             'read the items into a dictionary enumerator
             dicEnumerator = rr.GetEnumerator()

@@ -219,7 +219,7 @@ Public Class receiveVeh
 
         ' The path is relative to the working directory. When the file is absent, the default
         ' texts above stay in use.
-        If File.Exists("Strings.Resources") Then
+        If File.Exists("Strings.resources") Then
             Dim resources As New ResourceReader("Strings.resources")
             Dim idic As IDictionaryEnumerator = resources.GetEnumerator
             Dim ent As DictionaryEntry

@@ -177,7 +177,7 @@ Public Class rptCardPayments
         chrStr = TextToResource.Read("Strings")
         Dim objStr As System.Resources.ResourceReader
         Dim objStrTable As Collections.IDictionaryEnumerator
-        If System.IO.File.Exists("Strings.Resources") = True Then
+        If System.IO.File.Exists("Strings.resources") = True Then
             objStr = New System.Resources.ResourceReader("Strings.resources")
             Dim strmStr As Collections.DictionaryEntry
             objStrTable = objStr.GetEnumerator

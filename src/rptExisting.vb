@@ -142,7 +142,7 @@ Public Class rptExisting
 
         Dim intTest As Integer = TextToResource.Read("Strings")
         'CHECK WHETHER FILE EXIST
-        If IO.File.Exists("Strings.Resources") Then
+        If IO.File.Exists("Strings.resources") Then
 
             Dim rsxBooking As New Resources.ResourceReader("Strings.resources")
             Dim enumerator As IDictionaryEnumerator = rsxBooking.GetEnumerator

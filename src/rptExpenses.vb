@@ -180,7 +180,7 @@ Public Class rptExpenses
         loadStrtemp = TextToResource.Read("Strings")
 
         ' Without the resource file the designer captions stay.
-        If System.IO.File.Exists("Strings.Resources") Then
+        If System.IO.File.Exists("Strings.resources") Then
             'open resource file.
 
             Dim objReader As New System.Resources.ResourceReader("Strings.resources")

@@ -146,7 +146,7 @@ Public Class rptIncome
         Dim result As Integer = TextToResource.Read("Strings")
         ' The file is looked up relative to the current directory. Without it, the designer
         ' captions stay in place.
-        If System.IO.File.Exists("Strings.Resources") Then
+        If System.IO.File.Exists("Strings.resources") Then
             Dim reader As New System.Resources.ResourceReader("Strings.resources")
             Dim d As IDictionaryEnumerator
             d = reader.GetEnumerator

@@ -173,7 +173,7 @@ Public Class rptIncomeCar
         Dim ResourceId As Int32
         ResourceId = TextToResource.Read("Strings")
 
-        If System.IO.File.Exists("Strings.Resources") Then
+        If System.IO.File.Exists("Strings.resources") Then
             Dim TextResource As DictionaryEntry
             Dim Textenum As IDictionaryEnumerator
             Dim Reader As New System.Resources.ResourceReader("Strings.resources")

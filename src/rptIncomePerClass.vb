@@ -145,7 +145,7 @@ Public Class rptIncomePerClass
     End Function
     Function LoadResource()
         Dim readResult As Integer = TextToResource.Read("Strings")
-        If System.IO.File.Exists("Strings.Resources") Then
+        If System.IO.File.Exists("Strings.resources") Then
             Dim DictEntry As DictionaryEntry
             Dim DictEnumerator As IDictionaryEnumerator
             Dim ResourceReader As New ResourceReader("Strings.resources")

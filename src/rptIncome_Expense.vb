@@ -314,7 +314,7 @@ Public Class rptIncome_Expense
         cache = TextToResource.Read("Strings")
         ' Labels and buttons keep their designer text when the resource file is not in the current
         ' directory.
-        If File.Exists("Strings.Resources") = True Then
+        If File.Exists("Strings.resources") = True Then
             Dim myResourceSet As System.Resources.ResourceReader
             myResourceSet = New System.Resources.ResourceReader("Strings.resources")
             Dim currentEntry As DictionaryEntry

@@ -196,7 +196,7 @@ Public Class rptRentedOut
     Public Function LoadResource()
         Dim x As Integer
         x = TextToResource.Read("Strings")
-        If System.IO.File.Exists("Strings.Resources") Then
+        If System.IO.File.Exists("Strings.resources") Then
             Dim de As DictionaryEntry
             Dim ide As IDictionaryEnumerator
             Dim rr As New System.Resources.ResourceReader("Strings.resources")

@@ -175,7 +175,7 @@ Public Class rptRentedToday
 
         filename = TextToResource.Read("Strings")
 
-        If File.Exists("Strings.Resources") Then
+        If File.Exists("Strings.resources") Then
             Dim reader As System.Resources.ResourceReader
             reader = New System.Resources.ResourceReader("Strings.resources")
             Dim enumerator As IDictionaryEnumerator = reader.GetEnumerator()

@@ -182,7 +182,7 @@ Public Class rptReturnToday
         Dim ResourceChange As Integer
         ResourceChange = TextToResource.Read("Strings")
         Dim fileExists As Boolean
-        fileExists = System.IO.File.Exists("Strings.Resources")
+        fileExists = System.IO.File.Exists("Strings.resources")
         If fileExists = True Then
             Dim reader As New System.Resources.ResourceReader("Strings.resources")
             Dim d As IDictionaryEnumerator = reader.GetEnumerator

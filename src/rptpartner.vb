@@ -171,7 +171,7 @@ Public Class rptpartner
 
         ' Without the resource file, the designer's texts stay. Keys are matched in upper case,
         ' and unknown keys are ignored.
-        If IO.File.Exists("Strings.Resources") Then
+        If IO.File.Exists("Strings.resources") Then
             Dim resourceReader As Resources.ResourceReader = New Resources.ResourceReader("Strings.resources")
             Dim de As IDictionaryEnumerator = resourceReader.GetEnumerator()
             Dim de2 As DictionaryEntry

@@ -92,8 +92,17 @@ Namespace Global.System.Data.OleDb
             adapter = New SqliteDataAdapter(selectCommandText, selectConnection.Sqlite)
         End Sub
 
+        ' SQLite names a column read through a bracketed join "Name:1" where the join repeats the
+        ' name (CONTRACT and CUSTOMER both have Cust_ID); Jet kept "Name".
         Public Function Fill(ByVal dataSet As DataSet) As Integer
-            Return adapter.Fill(dataSet)
+            Dim count As Integer = adapter.Fill(dataSet)
+            For Each table As DataTable In dataSet.Tables
+                For Each column As DataColumn In table.Columns
+                    Dim name As String = Text.RegularExpressions.Regex.Replace(column.ColumnName, ":[0-9]+$", "")
+                    If Not table.Columns.Contains(name) Then column.ColumnName = name
+                Next
+            Next
+            Return count
         End Function
     End Class
 

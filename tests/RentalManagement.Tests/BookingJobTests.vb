@@ -1,0 +1,136 @@
+' Bookings, payments and the planner, driven from the main window as a user would.
+Public Class BookingJobTests
+    Private Shared ReadOnly Day1 As Date = New Date(Date.Today.Year, Date.Today.Month, 2)
+
+    Private Shared Function D(ByVal day As Date) As String
+        Return day.ToShortDateString()
+    End Function
+
+    ' One car, tax rates and a partner; rows are extra INSERTs.
+    Private Shared Sub Master(ByVal ParamArray rows() As String)
+        FreshDatabase(New String() {
+            "INSERT INTO MST_CAR (Business_ID, Car_Num_Plate, Car_Type, Del_Flag) VALUES ('CRM001', 'X1', 'Van', 'N')",
+            "INSERT INTO MST_TAX (Business_ID, LocTax_Rate, Tax_Rate, VISA_Commisn, MASTER_Commisn, AMEX_Commisn) VALUES ('CRM001', 5, 10, 3, 2, 4)",
+            "INSERT INTO MST_PARTNER (Business_ID, prtnr_ID, prtnr_Name, prtnr_Commisn, Del_Flag) VALUES ('CRM001', 'PRT001', 'Pat', 10, 'N')"}.Concat(rows).ToArray())
+    End Sub
+
+    ' Runs action on the next modal window, then closes it with Cancel.
+    Private Shared Sub Drive(Of T As Form)(ByVal action As Action(Of T))
+        Answer(Sub(f)
+                   action(CType(f, T))
+                   f.DialogResult = DialogResult.Cancel
+               End Sub)
+    End Sub
+
+    Private Shared Function Pick(ByVal day As Date) As Action(Of Form)
+        Return Sub(f)
+                   CType(f, myCalendar).Label1.Text = D(day)
+                   f.DialogResult = DialogResult.Yes
+               End Sub
+    End Function
+
+    ' The deposit through Make Payments: type and amount, then Accept.
+    Private Shared Sub Pay(ByVal dlg As dialogIssueVehicle, ByVal type As String, ByVal amount As String)
+        Answer(Sub(f)
+                   Dim p As frmPay = CType(f, frmPay)
+                   p.lbPaymentType.SelectedItem = type
+                   p.txtAmount.Text = amount
+                   Handle(p, "btnAccept_Click")
+                   f.DialogResult = DialogResult.Yes
+               End Sub)
+        Handle(dlg, "btnPayment_Click")
+    End Sub
+
+    ' A right click on a planner cell: the context menu's Popup with that cell as its source.
+    Private Shared Sub RightClick(ByVal main As Form1, ByVal cell As String)
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        GetType(ContextMenu).GetField("src_control", flags).SetValue(main.Popup, main.Controls.Find(cell, True).Single())
+        GetType(ContextMenu).GetMethod("OnPopup", flags).Invoke(main.Popup, New Object() {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub NewBookingFromTheMenuWithANewCustomerAndCashDeposit()
+        Master()
+        Shown.Clear()
+        Using main As New Form1
+            main.Show()
+            Drive(Of dialogIssueVehicle)(
+                Sub(dlg)
+                    Handle(dlg, "btnInsert_Click")
+                    dlg.cboxClass.SelectedIndex = 0
+                    Assert.Equal("1001", dlg.lblBNo.Text)
+                    dlg.cboxCarType.SelectedIndex = 0
+                    Assert.Equal("X1", dlg.cboxNumPlate.Text)
+                    Answer(Pick(Day1))
+                    Handle(dlg, "btnDtStart_Click")
+                    Answer(Pick(Day1.AddDays(2)))
+                    Handle(dlg, "btnDtReturn_Click")
+                    dlg.txtName.Text = "Bo"
+                    Drive(Of CustomerDetails)(
+                        Sub(c)
+                            c.txtPhone.Text = "555" : c.txtAddrs.Text = "Road 1" : c.txtPPortNo.Text = "P1" : c.txtDrvLicense.Text = "L1"
+                            Answer(Ok)
+                            Handle(c, "btnSave_Click")
+                        End Sub)
+                    Handle(dlg, "BtnCustDetails_Click")
+                    dlg.cboxPartner.SelectedIndex = 0
+                    dlg.txtAgPrice.Text = "200"
+                    Handle(dlg, "txtAgPrice_LostFocus")
+                    Assert.Equal("20", dlg.txtTax.Text)
+                    Assert.Equal("10", dlg.txtLoclTax.Text)
+                    Assert.Equal("230", dlg.txtTotal.Text)
+                    dlg.txtDlvPlace.Text = "Airport"
+                    Pay(dlg, "CASH", "100")
+                    Assert.Equal("130", dlg.txtDue.Text)
+                    Answer(Ok)
+                    Handle(dlg, "btnSave_Click")
+                End Sub)
+            Handle(main, "miIssueVehicle_Click")
+            Assert.Equal({"Data Saved Successfully...", "Data Saved Successfully..."}, Shown)
+            Dim row = Rows("SELECT Cust_ID, Car_Num_Plate, Cont_Start, Cont_End, Total_Charge, Deposite, Deposite_Type, Net_Due_Charge, prtnr_ID, prtnr_Commisn FROM CONTRACT WHERE Cont_ID = 'A1001'")(0)
+            Assert.Equal({"CID0001", "X1", Day1, Day1.AddDays(2), 230.0, 100.0, "CASH", 130.0, "PRT001", 20.0}, row.ItemArray)
+            Assert.Equal("Y", Scalar("SELECT Book_Flag FROM MST_CAR"))
+            Assert.Equal({"A1001", 100.0, "CASH"}, Rows("SELECT Pay_Id, Payment, Dep_Type FROM PAYMENT_DETAILS")(0).ItemArray)
+            Assert.Equal(0L, Scalar("SELECT count(*) FROM DTL_EXPENSE"))
+            Assert.Equal("Bo", main.Controls.Find("0-A1001-B", True).Single().Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NewBookingFromAnEmptyPlannerCellWithAFoundCustomerAndVisaDeposit()
+        Master("INSERT INTO CUSTOMER (Business_ID, Cust_ID, Cust_Name, Cust_Phone, Cust_Adrs, Cust_PassportNo, Cust_DrLicenseNo, Del_Flag) VALUES ('CRM001', 'CID0001', 'Al', '1', 'R', 'P', 'L', 'N')")
+        Shown.Clear()
+        Using main As New Form1
+            main.Show()
+            RightClick(main, "1-" & Day1.Day & "-" & Day1.Month & "-" & Day1.Year)
+            Assert.True(main.popNewRes.Enabled)
+            Drive(Of dialogIssueVehicle)(
+                Sub(dlg)
+                    Assert.Equal({"X1", D(Day1)}, {dlg.cboxNumPlate.Text, dlg.txtStart.Text})
+                    dlg.cboxClass.SelectedIndex = 0
+                    Answer(Pick(Day1.AddDays(1)))
+                    Handle(dlg, "btnDtReturn_Click")
+                    Answer(Sub(f)
+                               Dim find As FindCustomer = CType(f, FindCustomer)
+                               find.txtSearch.Text = "Al"
+                               Handle(find, "btnFind_Click")
+                               f.DialogResult = DialogResult.Yes
+                           End Sub)
+                    Handle(dlg, "btnCustomer_Click")
+                    Assert.Equal({"Al", "CID0001"}, {dlg.txtName.Text, dlg.lblCid.Text})
+                    dlg.txtAgPrice.Text = "100"
+                    Handle(dlg, "txtAgPrice_LostFocus")
+                    dlg.txtDlvPlace.Text = "Port"
+                    Pay(dlg, "VISA", "115")
+                    Answer(Ok)
+                    Handle(dlg, "btnSave_Click")
+                End Sub)
+            main.popNewRes.PerformClick()
+            Assert.Equal({"Data Saved Successfully..."}, Shown)
+            Assert.Equal({"A1001", "CID0001", 115.0, "VISA", 0.0}, Rows("SELECT Cont_ID, Cust_ID, Deposite, Deposite_Type, Net_Due_Charge FROM CONTRACT")(0).ItemArray)
+            Assert.Equal({"PAY00001", 115.0, "VISA"}, Rows("SELECT Payment_ID, Payment, Dep_Type FROM PAYMENT_DETAILS")(0).ItemArray)
+            Assert.Equal({"Credit Card Commission", 3.45, "A1001", "PAY00001"}, Rows("SELECT Expns_Type, Expns_Cost, Cont_ID, Payment_ID FROM DTL_EXPENSE")(0).ItemArray)
+            Assert.Equal("Al", main.Controls.Find("0-A1001-B", True).Single().Text)
+        End Using
+    End Sub
+End Class

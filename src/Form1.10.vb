@@ -162,7 +162,7 @@ Partial Public Class Form1
                 dlg.txtDlvPlace.Text = CStr(dsCust.Tables(0).Rows(0)("place_returned"))
             End If
             If Not IsDBNull(dsCust.Tables(0).Rows(0)("time_returned")) Then
-                dlg.dtpTime.Text = CStr(dsCust.Tables(0).Rows(0)("time_returned"))
+                dlg.dtpTime.Value = dsCust.Tables(0).Rows(0)("time_returned")
             End If
             If Not IsDBNull(dsCust.Tables(0).Rows(0)("Ag_price")) Then
                 dlg.txtAgPrice.Text = CStr(dsCust.Tables(0).Rows(0)("Ag_price"))

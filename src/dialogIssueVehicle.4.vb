@@ -104,7 +104,7 @@ Partial Public Class dialogIssueVehicle
             End If
             If Not IsDBNull(ds.Tables(0).Rows(0)("time_returned")) Then
                 ' A null return time leaves dtpTime at its previous value.
-                dtpTime.Text = ds.Tables(0).Rows(0)("time_returned")
+                dtpTime.Value = ds.Tables(0).Rows(0)("time_returned")
             End If
             If Not IsDBNull(ds.Tables(0).Rows(0)("Ag_Price")) Then
                 txtAgPrice.Text = ds.Tables(0).Rows(0)("Ag_Price")
@@ -237,7 +237,7 @@ Partial Public Class dialogIssueVehicle
                     End If
                     ' A null delivery time leaves dtpTime at its previous value.
                     If Not IsDBNull(dsPre.Tables(0).Rows(0)("Delivery Time")) Then
-                        dtpTime.Text = dsPre.Tables(0).Rows(0)("Delivery Time")
+                        dtpTime.Value = dsPre.Tables(0).Rows(0)("Delivery Time")
                     End If
                     If Not IsDBNull(dsPre.Tables(0).Rows(0)("AgPrice_Period")) Then
                         txtAgPrice.Text = dsPre.Tables(0).Rows(0)("AgPrice_Period")

@@ -38,7 +38,8 @@ Partial Class prebookingSelect
         Me.dgPreBooking.Name = "dgPreBooking"
         Me.dgPreBooking.ReadOnly = True
         Me.dgPreBooking.Size = New System.Drawing.Size(528, 192)
-        Me.dgPreBooking.TabIndex = 0
+        ' Not first in tab order: Mono's read-only DataGrid throws when it takes the focus empty.
+        Me.dgPreBooking.TabIndex = 3
         '
         'btnSelect
         '

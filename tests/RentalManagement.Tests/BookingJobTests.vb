@@ -133,4 +133,67 @@ Public Class BookingJobTests
             Assert.Equal("Al", main.Controls.Find("0-A1001-B", True).Single().Text)
         End Using
     End Sub
+
+    ' Save refuses a booking without a class, one whose customer has no details saved, and one
+    ' that overlaps another booking of the same car; none writes a contract.
+    <Fact>
+    Public Sub SaveRefusesNoClassMissingCustomerDetailsAndOverlap()
+        Master("INSERT INTO CUSTOMER (Business_ID, Cust_ID, Cust_Name, Cust_Phone, Cust_Adrs, Cust_PassportNo, Cust_DrLicenseNo, Del_Flag) VALUES ('CRM001', 'CID0001', 'Al', '1', 'R', 'P', 'L', 'N')",
+               "INSERT INTO CONTRACT (Business_ID, Cont_ID, Cust_ID, Car_Num_Plate, Cont_Start, Cont_End, Del_Flag) VALUES ('CRM001', 'A1001', 'CID0001', 'X1', CDate('" & D(Day1.AddDays(3)) & "'), CDate('" & D(Day1.AddDays(5)) & "'), 'N')")
+        Shown.Clear()
+        Using dlg As New dialogIssueVehicle
+            dlg.lblLoad.Text = "NEW"
+            dlg.Show()
+            dlg.cboxCarType.SelectedIndex = 0
+            dlg.txtStart.Text = D(Day1)
+            dlg.txtReturn.Text = D(Day1.AddDays(1))
+            dlg.txtName.Text = "Cy"
+            dlg.txtAgPrice.Text = "100"
+            Handle(dlg, "txtAgPrice_LostFocus")
+            dlg.txtDlvPlace.Text = "Port"
+            Answer(Ok)
+            Handle(dlg, "btnSave_Click")
+            dlg.cboxClass.SelectedIndex = 0
+            Answer(Ok)
+            Handle(dlg, "btnSave_Click")
+            Answer(Sub(f)
+                       CType(f, FindCustomer).binddata("*")
+                       f.DialogResult = DialogResult.Yes
+                   End Sub)
+            Handle(dlg, "btnCustomer_Click")
+            dlg.txtReturn.Text = D(Day1.AddDays(3))
+            Answer(Ok)
+            Handle(dlg, "btnSave_Click")
+        End Using
+        Assert.Equal({"Select Class", "Enter Customer Details First...", "Overlapping Reservation is not Allowed..."}, Shown)
+        Assert.Equal(1L, Scalar("SELECT count(*) FROM CONTRACT"))
+    End Sub
+
+    <Fact>
+    Public Sub PrebookingIsConvertedIntoABooking()
+        Dim start As Date = Date.Today.AddDays(1)
+        Master("INSERT INTO CUSTOMER (Business_ID, Cust_ID, Cust_Name, Cust_Phone, Cust_Adrs, Cust_PassportNo, Cust_DrLicenseNo, PreBook_ID, Del_Flag) VALUES ('CRM001', 'CID0001', 'Di', '1', 'R', 'P', 'L', 'PBN0001', 'N')",
+               "INSERT INTO PRE_BOOKING (Business_ID, PreBook_ID, Cust_ID, Car_type, PreBook_Type, Delivery_Place, prtnr_ID, PreBook_Date, PreBook_Start, PreBook_End, Delivery_Time, AgPrice_Period, Del_Flag) VALUES ('CRM001', 'PBN0001', 'CID0001', 'Van', 'Paid', 'Gate', 'PRT001', CDate('" & D(Date.Today) & "'), CDate('" & D(start) & "'), CDate('" & D(start.AddDays(2)) & "'), '1900-01-01 10:00:00', 300, 'N')")
+        Shown.Clear()
+        Using main As New Form1
+            main.Show()
+            Drive(Of dialogIssueVehicle)(
+                Sub(dlg)
+                    Answer(Yes)
+                    Handle(dlg, "btnPreBooking_Click")
+                    Assert.Equal({"Di", "Van", D(start), D(start.AddDays(2)), "Gate", "300", "30", "15", "345"},
+                                 {dlg.txtName.Text, dlg.cboxCarType.Text, dlg.txtStart.Text, dlg.txtReturn.Text, dlg.txtDlvPlace.Text, dlg.txtAgPrice.Text, dlg.txtTax.Text, dlg.txtLoclTax.Text, dlg.txtTotal.Text})
+                    dlg.cboxClass.SelectedIndex = 0
+                    dlg.cboxNumPlate.SelectedIndex = 0
+                    Answer(Ok)
+                    Handle(dlg, "btnSave_Click")
+                    Drive(Of prebookingSelect)(Sub(f) Assert.Equal(0, CType(f.dgPreBooking.DataSource, DataTable).Rows.Count))
+                    Handle(dlg, "btnPreBooking_Click")
+                End Sub)
+            Handle(main, "miIssueVehicle_Click")
+        End Using
+        Assert.Equal({"Data Saved Successfully..."}, Shown)
+        Assert.Equal({"CID0001", "X1", start, 300.0, 345.0, "PRT001", 30.0}, Rows("SELECT Cust_ID, Car_Num_Plate, Cont_Start, Ag_price, Total_Charge, prtnr_ID, prtnr_Commisn FROM CONTRACT WHERE Cont_ID = 'A1001'")(0).ItemArray)
+        Assert.Equal("Y", Scalar("SELECT Del_Flag FROM PRE_BOOKING"))
+    End Sub
 End Class

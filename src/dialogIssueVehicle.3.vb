@@ -283,8 +283,9 @@ Partial Public Class dialogIssueVehicle
         'check that dataset contains data
         If ds.Tables(0).Rows.Count > 0 Then
             'load data in combo
-            cboxClass.DataSource = ds.Tables(0)
+            ' DisplayMember first: binding selects row 0, and the class handler reads the shown text.
             cboxClass.DisplayMember = "Class"
+            cboxClass.DataSource = ds.Tables(0)
         End If
         If lblConId.Text = "" Then
             ' Binding a DataSource selects the first row, so a form with no contract clears the

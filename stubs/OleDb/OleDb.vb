@@ -92,8 +92,17 @@ Namespace Global.System.Data.OleDb
             adapter = New SqliteDataAdapter(selectCommandText, selectConnection.Sqlite)
         End Sub
 
+        ' SQLite names a column that two tables of a bracketed join share "Cust_ID:1"; Jet names it
+        ' "Cust_ID", as the callers read it, so the suffix goes where no other column has the name.
         Public Function Fill(ByVal dataSet As DataSet) As Integer
-            Return adapter.Fill(dataSet)
+            Dim count As Integer = adapter.Fill(dataSet)
+            For Each table As DataTable In dataSet.Tables
+                For Each column As DataColumn In table.Columns
+                    Dim jetName As String = Text.RegularExpressions.Regex.Replace(column.ColumnName, ":[0-9]+$", "")
+                    If Not table.Columns.Contains(jetName) Then column.ColumnName = jetName
+                Next
+            Next
+            Return count
         End Function
     End Class
 

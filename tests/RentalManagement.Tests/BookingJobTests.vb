@@ -41,6 +41,30 @@ Public Class BookingJobTests
         Handle(dlg, "btnPayment_Click")
     End Sub
 
+    ' A booking on X1 from Day1 to Day1 + 2, paid 100 by VISA with its commission expense.
+    Private Shared Sub Booked(ByVal ParamArray rows() As String)
+        Master(New String() {
+            "INSERT INTO CLASS (Class, start) VALUES ('B', 2000)",
+            "INSERT INTO CUSTOMER (Business_ID, Cust_ID, Cust_Name, Cust_Phone, Cust_Adrs, Cust_PassportNo, Cust_DrLicenseNo, Del_Flag) VALUES ('CRM001', 'CID0001', 'Al', '1', 'R', 'P', 'L', 'N')",
+            "INSERT INTO CONTRACT (Business_ID, Cont_ID, Cust_ID, Car_Num_Plate, Cont_Start, Cont_End, place_returned, time_returned, Ag_price, Ag_Price_Inc, Insurance, Tax, Tax_Rate, Local_Tax, Local_Tax_Rate, Total_Charge, Net_Due_Charge, prtnr_Commisn, Deposite, Deposite_Type, Del_Flag) VALUES ('CRM001', 'A1001', 'CID0001', 'X1', CDate('" &
+            D(Day1) & "'), CDate('" & D(Day1.AddDays(2)) & "'), 'Port', '1900-01-01 10:00:00', 200, 230, 0, 20, 10, 10, 5, 230, 130, 0, 100, 'VISA', 'N')",
+            "INSERT INTO PAYMENT_DETAILS (Payment_ID, Pay_Id, Pay_Date, Car_Num_Plate, TotalAmount, Amount, Payment, Dep_Type, Details) VALUES ('PAY00001', 'A1001', CDate('" & D(Day1) & "'), 'X1', 230, 130, 100, 'VISA', 'Amount Payed')",
+            "INSERT INTO DTL_EXPENSE (Business_ID, Expns_Id, Expns_Date, Expns_Type, Expns_Subtype, Expns_Cost, Car_Num_Plate, Cont_ID, Payment_ID, PaymentType) VALUES ('CRM001', 'EXP0000001', CDate('" & D(Day1) & "'), 'Credit Card Commission', 'Others', 3, 'X1', 'A1001', 'PAY00001', 'VISA')"}.Concat(rows).ToArray())
+    End Sub
+
+    ' A control's own mouse event, as the mouse raises it.
+    Private Shared Sub Mouse(ByVal target As Control, ByVal name As String, Optional ByVal x As Integer = 5)
+        GetType(Control).GetMethod("On" & name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(target, New Object() {New MouseEventArgs(MouseButtons.Left, 1, x, 5, 0)})
+    End Sub
+
+    ' The booking label of A1001 clicked on the planner.
+    Private Shared Function Click(ByVal main As Form1) As Label
+        Dim label As Label = CType(main.Controls.Find("0-A1001-B", True).Single(), Label)
+        Mouse(label, "MouseDown")
+        Mouse(label, "MouseUp")
+        Return label
+    End Function
+
     ' A right click on a planner cell: the context menu's Popup with that cell as its source.
     Private Shared Sub RightClick(ByVal main As Form1, ByVal cell As String)
         Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
@@ -195,5 +219,67 @@ Public Class BookingJobTests
         Assert.Equal({"Data Saved Successfully..."}, Shown)
         Assert.Equal({"CID0001", "X1", start, 300.0, 345.0, "PRT001", 30.0}, Rows("SELECT Cust_ID, Car_Num_Plate, Cont_Start, Ag_price, Total_Charge, prtnr_ID, prtnr_Commisn FROM CONTRACT WHERE Cont_ID = 'A1001'")(0).ItemArray)
         Assert.Equal("Y", Scalar("SELECT Del_Flag FROM PRE_BOOKING"))
+    End Sub
+
+    ' Make Payments in an edited booking: a payment row clicked, its amount changed and Edit.
+    <Fact>
+    Public Sub PaymentRowIsEditedWithItsCommissionAndTheContract()
+        Booked()
+        Using main As New Form1
+            main.Show()
+            Click(main)
+            Drive(Of dialogIssueVehicle)(
+                Sub(dlg)
+                    Handle(dlg, "btnEdit_Click")
+                    Answer(Sub(f)
+                               Dim p As frmPay = CType(f, frmPay)
+                               Handle(p, "dgPayDtl_Click")
+                               Assert.Equal({"100", "VISA"}, {p.txtAmount.Text, p.lblPayment.Text})
+                               p.txtAmount.Text = "80"
+                               Handle(p, "btnEdit_Click")
+                               f.DialogResult = DialogResult.OK
+                           End Sub)
+                    Handle(dlg, "btnPayment_Click")
+                    Assert.Equal({"80", "150"}, {dlg.txtDeposit.Text, dlg.txtDue.Text})
+                End Sub)
+            Handle(main, "miEditReservation_Click")
+        End Using
+        Assert.Equal({80.0, 150.0, "VISA"}, Rows("SELECT Payment, Amount, Dep_Type FROM PAYMENT_DETAILS")(0).ItemArray)
+        Assert.Equal(2.4, CDbl(Scalar("SELECT Expns_Cost FROM DTL_EXPENSE")), 6)
+        Assert.Equal({80.0, 150.0}, Rows("SELECT Deposite, Net_Due_Charge FROM CONTRACT")(0).ItemArray)
+    End Sub
+
+    ' Edit Booking loads the clicked booking; a new class and end date renumber it with its
+    ' payment and expense rows. Revert puts back what Edit found.
+    <Fact>
+    Public Sub EditBookingChangesClassAndDatesAndRevertRestores()
+        Booked()
+        Shown.Clear()
+        Using main As New Form1
+            main.Show()
+            Click(main)
+            Drive(Of dialogIssueVehicle)(
+                Sub(dlg)
+                    Assert.Equal({"Al", "X1", D(Day1), D(Day1.AddDays(2)), "A", "1001", "230"},
+                                 {dlg.txtName.Text, dlg.cboxNumPlate.Text, dlg.txtStart.Text, dlg.txtReturn.Text, dlg.cboxClass.Text, dlg.lblBNo.Text, dlg.txtTotal.Text})
+                    Handle(dlg, "btnEdit_Click")
+                    dlg.txtName.Text = "Zed"
+                    Handle(dlg, "btnRevert_Click")
+                    Assert.Equal("Al", dlg.txtName.Text)
+                    Handle(dlg, "btnEdit_Click")
+                    dlg.cboxClass.SelectedIndex = 1
+                    Assert.Equal("2001", dlg.lblBNo.Text)
+                    Answer(Pick(Day1.AddDays(4)))
+                    Handle(dlg, "btnDtReturn_Click")
+                    Answer(Ok)
+                    Handle(dlg, "btnSave_Click")
+                End Sub)
+            main.ToolBar1.GetType().GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main.ToolBar1, New Object() {New ToolBarButtonClickEventArgs(main.ToolBar1.Buttons(1))})
+            Assert.Equal("Al", main.Controls.Find("0-B2001-B", True).Single().Text)
+        End Using
+        Assert.Equal({"Data Saved Successfully..."}, Shown)
+        Assert.Equal({"B2001", Day1, Day1.AddDays(4), "Al"}, Rows("SELECT Cont_ID, Cont_Start, Cont_End, Cust_Name FROM CONTRACT JOIN CUSTOMER USING (Cust_ID)")(0).ItemArray)
+        Assert.Equal("B2001", Scalar("SELECT Pay_Id FROM PAYMENT_DETAILS"))
+        Assert.Equal("B2001", Scalar("SELECT Cont_ID FROM DTL_EXPENSE"))
     End Sub
 End Class

@@ -57,6 +57,18 @@ Public Class BookingJobTests
         GetType(Control).GetMethod("On" & name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(target, New Object() {New MouseEventArgs(MouseButtons.Left, 1, x, 5, 0)})
     End Sub
 
+    ' The booking label dragged by the mouse: from its middle, or from its right edge.
+    Private Shared Sub Drag(ByVal main As Form1, ByVal dx As Integer, ByVal dy As Integer, Optional ByVal edge As Boolean = False)
+        Dim label As Control = main.Controls.Find("0-A1001-B", True).Single()
+        Dim x As Integer = If(edge, label.Width - 3, 5)
+        Cursor.Position = New Drawing.Point(300, 300)
+        Mouse(label, "MouseMove", x)
+        Mouse(label, "MouseDown", x)
+        Cursor.Position = New Drawing.Point(300 + dx, 300 + dy)
+        Mouse(label, "MouseMove", x + dx)
+        Mouse(label, "MouseUp", x + dx)
+    End Sub
+
     ' The booking label of A1001 clicked on the planner.
     Private Shared Function Click(ByVal main As Form1) As Label
         Dim label As Label = CType(main.Controls.Find("0-A1001-B", True).Single(), Label)
@@ -281,5 +293,33 @@ Public Class BookingJobTests
         Assert.Equal({"B2001", Day1, Day1.AddDays(4), "Al"}, Rows("SELECT Cont_ID, Cont_Start, Cont_End, Cust_Name FROM CONTRACT JOIN CUSTOMER USING (Cust_ID)")(0).ItemArray)
         Assert.Equal("B2001", Scalar("SELECT Pay_Id FROM PAYMENT_DETAILS"))
         Assert.Equal("B2001", Scalar("SELECT Cont_ID FROM DTL_EXPENSE"))
+    End Sub
+
+    ' A click selects a booking and a hover shows it; with UnLock pushed a drag to the next car
+    ' and day, then a drag of its right edge, move the contract with its payment and expense
+    ' rows; an edge dragged over another booking is refused.
+    <Fact>
+    Public Sub PlannerClickHoverDragAndEdge()
+        Booked("INSERT INTO MST_CAR (Business_ID, Car_Num_Plate, Car_Type, Del_Flag) VALUES ('CRM001', 'X2', 'Van', 'N')",
+               "INSERT INTO CONTRACT (Business_ID, Cont_ID, Cust_ID, Car_Num_Plate, Cont_Start, Cont_End, prtnr_Commisn, Del_Flag) VALUES ('CRM001', 'A1002', 'CID0001', 'X2', CDate('" & D(Day1.AddDays(8)) & "'), CDate('" & D(Day1.AddDays(9)) & "'), 0, 'N')")
+        Shown.Clear()
+        Using main As New Form1
+            main.Show()
+            Dim label As Label = Click(main)
+            Assert.True(main.ToolBar1.Buttons(4).Enabled AndAlso main.ToolBar1.Buttons(7).Enabled AndAlso main.miCutReservation.Enabled AndAlso main.miDeleteReservation.Enabled)
+            GetType(Control).GetMethod("OnMouseHover", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(label, New Object() {EventArgs.Empty})
+            Assert.StartsWith("Booking person: Al Start Date: " & Day1.ToString, main.StatusBar1.Panels(1).Text)
+            main.ToolBar1.Buttons(3).Pushed = True
+            Drag(main, 26, 26)
+            Assert.Equal({"X2", Day1.AddDays(1), Day1.AddDays(3)}, Rows("SELECT Car_Num_Plate, Cont_Start, Cont_End FROM CONTRACT WHERE Cont_ID = 'A1001'")(0).ItemArray)
+            Assert.Equal({"X2", Day1.AddDays(1)}, Rows("SELECT Car_Num_Plate, Pay_Date FROM PAYMENT_DETAILS")(0).ItemArray)
+            Assert.Equal({"X2", Day1.AddDays(1)}, Rows("SELECT Car_Num_Plate, Expns_Date FROM DTL_EXPENSE")(0).ItemArray)
+            Drag(main, 78, 0, True)
+            Assert.Equal(Day1.AddDays(6), Scalar("SELECT Cont_End FROM CONTRACT WHERE Cont_ID = 'A1001'"))
+            Answer(Ok)
+            Drag(main, 52, 0, True)
+            Assert.Equal({"Overlapping Reservation is not Allowed..."}, Shown)
+            Assert.Equal(Day1.AddDays(6), Scalar("SELECT Cont_End FROM CONTRACT WHERE Cont_ID = 'A1001'"))
+        End Using
     End Sub
 End Class

@@ -322,4 +322,38 @@ Public Class BookingJobTests
             Assert.Equal(Day1.AddDays(6), Scalar("SELECT Cont_End FROM CONTRACT WHERE Cont_ID = 'A1001'"))
         End Using
     End Sub
+
+    ' Cut and Paste onto an empty cell by the menu, the toolbar and the popup; then Delete.
+    <Fact>
+    Public Sub PlannerCutPasteAndDelete()
+        Booked("INSERT INTO MST_CAR (Business_ID, Car_Num_Plate, Car_Type, Del_Flag) VALUES ('CRM001', 'X2', 'Van', 'N')")
+        Dim cell = Function(row As Integer, day As Integer) row & "-" & day & "-" & Day1.Month & "-" & Day1.Year
+        Dim place = Function() Rows("SELECT Car_Num_Plate, Cont_Start, Cont_End FROM CONTRACT")(0).ItemArray
+        Dim toolbar = Sub(main As Form1, button As Integer) GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main.ToolBar1, New Object() {New ToolBarButtonClickEventArgs(main.ToolBar1.Buttons(button))})
+        Using main As New Form1
+            main.Show()
+            Click(main)
+            main.miCutReservation.PerformClick()
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main.Controls.Find(cell(2, 10), True).Single(), New Object() {EventArgs.Empty})
+            main.miPasteReservation.PerformClick()
+            Assert.Equal({"X2", Day1.AddDays(8), Day1.AddDays(10)}, place())
+            Click(main)
+            toolbar(main, 4)
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main.Controls.Find(cell(1, 20), True).Single(), New Object() {EventArgs.Empty})
+            toolbar(main, 6)
+            Assert.Equal({"X1", Day1.AddDays(18), Day1.AddDays(20)}, place())
+            Click(main)
+            RightClick(main, "0-A1001-B")
+            main.popCutRes.PerformClick()
+            RightClick(main, cell(2, 5))
+            Assert.True(main.popPasteRes.Enabled)
+            main.popPasteRes.PerformClick()
+            Assert.Equal({"X2", Day1.AddDays(3), Day1.AddDays(5)}, place())
+            Click(main)
+            RightClick(main, "0-A1001-B")
+            main.popDeleteRes.PerformClick()
+            Assert.Empty(main.Controls.Find("0-A1001-B", True))
+        End Using
+        Assert.Equal(0L, Scalar("SELECT (SELECT count(*) FROM CONTRACT) + (SELECT count(*) FROM PAYMENT_DETAILS) + (SELECT count(*) FROM DTL_EXPENSE)"))
+    End Sub
 End Class

@@ -356,4 +356,40 @@ Public Class BookingJobTests
         End Using
         Assert.Equal(0L, Scalar("SELECT (SELECT count(*) FROM CONTRACT) + (SELECT count(*) FROM PAYMENT_DETAILS) + (SELECT count(*) FROM DTL_EXPENSE)"))
     End Sub
+
+    ' Next Year, Previous Year and Current Month by menu and toolbar, the month tabs, and the
+    ' Tool Bar and Status Bar toggles.
+    <Fact>
+    Public Sub YearNavigationMonthTabsAndToggles()
+        Dim later As New Date(Day1.Year + 1, 1, 5)
+        Booked("INSERT INTO CONTRACT (Business_ID, Cont_ID, Cust_ID, Car_Num_Plate, Cont_Start, Cont_End, Del_Flag) VALUES ('CRM001', 'A1002', 'CID0001', 'X1', CDate('" & D(later) & "'), CDate('" & D(later.AddDays(1)) & "'), 'N')")
+        Dim toolbar = Sub(main As Form1, button As Integer) GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main.ToolBar1, New Object() {New ToolBarButtonClickEventArgs(main.ToolBar1.Buttons(button))})
+        Dim shown = Function(main As Form1) main.Controls.Find("0-A1001-B", True).Length & main.Controls.Find("0-A1002-B", True).Length
+        Using main As New Form1
+            main.Show()
+            Assert.Equal("10", shown(main))
+            main.miNextYear.PerformClick()
+            Assert.Equal("01", shown(main))
+            Assert.EndsWith(CStr(later.Year), main.StatusBar1.Panels(0).Text)
+            toolbar(main, 8)
+            Assert.Equal("10", shown(main))
+            toolbar(main, 10)
+            Assert.Equal("01", shown(main))
+            main.miPrevYear.PerformClick()
+            Assert.Equal("10", shown(main))
+            main.monthTab.SelectedIndex = (Day1.Month + 5) Mod 12
+            Assert.Equal(MonthName((Day1.Month + 5) Mod 12 + 1) & "-" & Day1.Year, main.StatusBar1.Panels(0).Text)
+            main.miCurrentMonth.PerformClick()
+            Assert.Equal(Day1.Month - 1, main.monthTab.SelectedIndex)
+            main.monthTab.SelectedIndex = (Day1.Month + 5) Mod 12
+            toolbar(main, 9)
+            Assert.Equal(Day1.Month - 1, main.monthTab.SelectedIndex)
+            main.miToggleToolBar.PerformClick()
+            main.miToggleStatusBar.PerformClick()
+            Assert.False(main.ToolBar1.Visible OrElse main.StatusBar1.Visible)
+            main.miToggleToolBar.PerformClick()
+            main.miToggleStatusBar.PerformClick()
+            Assert.True(main.ToolBar1.Visible AndAlso main.StatusBar1.Visible)
+        End Using
+    End Sub
 End Class

@@ -392,4 +392,41 @@ Public Class BookingJobTests
             Assert.True(main.ToolBar1.Visible AndAlso main.StatusBar1.Visible)
         End Using
     End Sub
+
+    ' The grid tabs list today's deliveries and returns (and those of a picked date), the cars
+    ' rented out in a range or all of them, and the pre-bookings still to come.
+    <Fact>
+    Public Sub GridTabsListTheirRows()
+        Dim today As Date = Date.Today
+        Dim contract = Function(id As String, start As Date, finish As Date) "INSERT INTO CONTRACT (Business_ID, Cont_ID, Cust_ID, Car_Num_Plate, Cont_Start, Cont_End, Del_Flag) VALUES ('CRM001', '" & id & "', 'CID0001', 'X1', CDate('" & D(start) & "'), CDate('" & D(finish) & "'), 'N')"
+        Booked(contract("A1002", today, today.AddDays(1)), contract("A1003", today.AddDays(-40), today),
+               "INSERT INTO PRE_BOOKING (Business_ID, PreBook_ID, Cust_ID, Car_type, PreBook_Start, PreBook_End, AgPrice_Period, Del_Flag) VALUES ('CRM001', 'PBN0001', 'CID0002', 'Van', CDate('" & D(today.AddDays(3)) & "'), CDate('" & D(today.AddDays(4)) & "'), 90, 'N')",
+               "INSERT INTO CUSTOMER (Business_ID, Cust_ID, Cust_Name, PreBook_ID, Del_Flag) VALUES ('CRM001', 'CID0002', 'Pre', 'PBN0001', 'N')")
+        Dim ids = Function(grid As DataGrid) String.Join(" ", CType(grid.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(2)) & ">" & CStr(r(3))))
+        Dim span = Function(start As Date, finish As Date) CStr(start) & ">" & CStr(finish)
+        Using main As New Form1
+            main.Show()
+            main.reportsTab.SelectedIndex = 1
+            Assert.Equal(span(today, today.AddDays(1)), ids(main.dgTodayIssue))
+            Answer(Pick(Day1))
+            Handle(main, "btnTodayIssue_Click")
+            Assert.Equal(span(Day1, Day1.AddDays(2)), ids(main.dgTodayIssue))
+            main.reportsTab.SelectedIndex = 2
+            Assert.Equal(span(today.AddDays(-40), today), ids(main.dgTodayReturn))
+            Answer(Pick(Day1.AddDays(2)))
+            Handle(main, "btnTodayReturn_Click")
+            Assert.Equal(span(Day1, Day1.AddDays(2)), ids(main.dgTodayReturn))
+            main.reportsTab.SelectedIndex = 3
+            Assert.Equal(3, CType(main.dgRentOut.DataSource, DataTable).Rows.Count)
+            Answer(Pick(today.AddDays(-45)))
+            Handle(main, "btnRentOutStart_Click")
+            Answer(Pick(today.AddDays(-35)))
+            Handle(main, "btnRentOutEnDt_Click")
+            Assert.Equal(span(today.AddDays(-40), today), ids(main.dgRentOut))
+            main.cbShowAll.Checked = True
+            Assert.Equal(3, CType(main.dgRentOut.DataSource, DataTable).Rows.Count)
+            main.reportsTab.SelectedIndex = 4
+            Assert.Equal({"PBN0001", "Pre", "90"}, CType(main.dgExitPreBook.DataSource, DataTable).Rows(0).ItemArray.Where(Function(v, i) i = 0 OrElse i = 1 OrElse i = 4).Select(Function(v) CStr(v)))
+        End Using
+    End Sub
 End Class

@@ -77,6 +77,10 @@ Public Class BookingJobTests
         Return label
     End Function
 
+    Private Shared Sub Toolbar(ByVal main As Form1, ByVal button As Integer)
+        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main.ToolBar1, New Object() {New ToolBarButtonClickEventArgs(main.ToolBar1.Buttons(button))})
+    End Sub
+
     ' A right click on a planner cell: the context menu's Popup with that cell as its source.
     Private Shared Sub RightClick(ByVal main As Form1, ByVal cell As String)
         Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
@@ -233,7 +237,7 @@ Public Class BookingJobTests
         Assert.Equal("Y", Scalar("SELECT Del_Flag FROM PRE_BOOKING"))
     End Sub
 
-    ' Make Payments in an edited booking: a payment row clicked, its amount changed and Edit.
+    ' Make Payments in a booking edited from the popup: a payment row clicked, its amount changed and Edit.
     <Fact>
     Public Sub PaymentRowIsEditedWithItsCommissionAndTheContract()
         Booked()
@@ -254,17 +258,18 @@ Public Class BookingJobTests
                     Handle(dlg, "btnPayment_Click")
                     Assert.Equal({"80", "150"}, {dlg.txtDeposit.Text, dlg.txtDue.Text})
                 End Sub)
-            Handle(main, "miEditReservation_Click")
+            RightClick(main, "0-A1001-B")
+            main.popEditRes.PerformClick()
         End Using
         Assert.Equal({80.0, 150.0, "VISA"}, Rows("SELECT Payment, Amount, Dep_Type FROM PAYMENT_DETAILS")(0).ItemArray)
         Assert.Equal(2.4, CDbl(Scalar("SELECT Expns_Cost FROM DTL_EXPENSE")), 6)
         Assert.Equal({80.0, 150.0}, Rows("SELECT Deposite, Net_Due_Charge FROM CONTRACT")(0).ItemArray)
     End Sub
 
-    ' Edit Booking loads the clicked booking; a new class and end date renumber it with its
-    ' payment and expense rows. Revert puts back what Edit found.
+    ' Edit Booking (menu, then toolbar) loads the clicked booking; Revert puts back what Edit
+    ' found; new dates keep the number, a new class renumbers it with its payment and expense.
     <Fact>
-    Public Sub EditBookingChangesClassAndDatesAndRevertRestores()
+    Public Sub EditBookingRevertNewDatesAndNewClass()
         Booked()
         Shown.Clear()
         Using main As New Form1
@@ -279,18 +284,27 @@ Public Class BookingJobTests
                     Handle(dlg, "btnRevert_Click")
                     Assert.Equal("Al", dlg.txtName.Text)
                     Handle(dlg, "btnEdit_Click")
-                    dlg.cboxClass.SelectedIndex = 1
-                    Assert.Equal("2001", dlg.lblBNo.Text)
                     Answer(Pick(Day1.AddDays(4)))
                     Handle(dlg, "btnDtReturn_Click")
                     Answer(Ok)
                     Handle(dlg, "btnSave_Click")
                 End Sub)
-            main.ToolBar1.GetType().GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main.ToolBar1, New Object() {New ToolBarButtonClickEventArgs(main.ToolBar1.Buttons(1))})
+            main.miEditReservation.PerformClick()
+            Assert.Equal(Day1.AddDays(4), Scalar("SELECT Cont_End FROM CONTRACT WHERE Cont_ID = 'A1001'"))
+            Click(main)
+            Drive(Of dialogIssueVehicle)(
+                Sub(dlg)
+                    Handle(dlg, "btnEdit_Click")
+                    dlg.cboxClass.SelectedIndex = 1
+                    Assert.Equal("2001", dlg.lblBNo.Text)
+                    Answer(Ok)
+                    Handle(dlg, "btnSave_Click")
+                End Sub)
+            Toolbar(main, 1)
             Assert.Equal("Al", main.Controls.Find("0-B2001-B", True).Single().Text)
         End Using
-        Assert.Equal({"Data Saved Successfully..."}, Shown)
-        Assert.Equal({"B2001", Day1, Day1.AddDays(4), "Al"}, Rows("SELECT Cont_ID, Cont_Start, Cont_End, Cust_Name FROM CONTRACT JOIN CUSTOMER USING (Cust_ID)")(0).ItemArray)
+        Assert.Equal({"Data Saved Successfully...", "Data Saved Successfully..."}, Shown)
+        Assert.Equal({"B2001", Day1, Day1.AddDays(4)}, Rows("SELECT Cont_ID, Cont_Start, Cont_End FROM CONTRACT")(0).ItemArray)
         Assert.Equal("B2001", Scalar("SELECT Pay_Id FROM PAYMENT_DETAILS"))
         Assert.Equal("B2001", Scalar("SELECT Cont_ID FROM DTL_EXPENSE"))
     End Sub
@@ -329,7 +343,6 @@ Public Class BookingJobTests
         Booked("INSERT INTO MST_CAR (Business_ID, Car_Num_Plate, Car_Type, Del_Flag) VALUES ('CRM001', 'X2', 'Van', 'N')")
         Dim cell = Function(row As Integer, day As Integer) row & "-" & day & "-" & Day1.Month & "-" & Day1.Year
         Dim place = Function() Rows("SELECT Car_Num_Plate, Cont_Start, Cont_End FROM CONTRACT")(0).ItemArray
-        Dim toolbar = Sub(main As Form1, button As Integer) GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main.ToolBar1, New Object() {New ToolBarButtonClickEventArgs(main.ToolBar1.Buttons(button))})
         Using main As New Form1
             main.Show()
             Click(main)
@@ -338,9 +351,9 @@ Public Class BookingJobTests
             main.miPasteReservation.PerformClick()
             Assert.Equal({"X2", Day1.AddDays(8), Day1.AddDays(10)}, place())
             Click(main)
-            toolbar(main, 4)
+            Toolbar(main, 4)
             GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main.Controls.Find(cell(1, 20), True).Single(), New Object() {EventArgs.Empty})
-            toolbar(main, 6)
+            Toolbar(main, 6)
             Assert.Equal({"X1", Day1.AddDays(18), Day1.AddDays(20)}, place())
             Click(main)
             RightClick(main, "0-A1001-B")
@@ -363,7 +376,6 @@ Public Class BookingJobTests
     Public Sub YearNavigationMonthTabsAndToggles()
         Dim later As New Date(Day1.Year + 1, 1, 5)
         Booked("INSERT INTO CONTRACT (Business_ID, Cont_ID, Cust_ID, Car_Num_Plate, Cont_Start, Cont_End, Del_Flag) VALUES ('CRM001', 'A1002', 'CID0001', 'X1', CDate('" & D(later) & "'), CDate('" & D(later.AddDays(1)) & "'), 'N')")
-        Dim toolbar = Sub(main As Form1, button As Integer) GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main.ToolBar1, New Object() {New ToolBarButtonClickEventArgs(main.ToolBar1.Buttons(button))})
         Dim shown = Function(main As Form1) main.Controls.Find("0-A1001-B", True).Length & main.Controls.Find("0-A1002-B", True).Length
         Using main As New Form1
             main.Show()
@@ -371,9 +383,9 @@ Public Class BookingJobTests
             main.miNextYear.PerformClick()
             Assert.Equal("01", shown(main))
             Assert.EndsWith(CStr(later.Year), main.StatusBar1.Panels(0).Text)
-            toolbar(main, 8)
+            Toolbar(main, 8)
             Assert.Equal("10", shown(main))
-            toolbar(main, 10)
+            Toolbar(main, 10)
             Assert.Equal("01", shown(main))
             main.miPrevYear.PerformClick()
             Assert.Equal("10", shown(main))
@@ -382,7 +394,7 @@ Public Class BookingJobTests
             main.miCurrentMonth.PerformClick()
             Assert.Equal(Day1.Month - 1, main.monthTab.SelectedIndex)
             main.monthTab.SelectedIndex = (Day1.Month + 5) Mod 12
-            toolbar(main, 9)
+            Toolbar(main, 9)
             Assert.Equal(Day1.Month - 1, main.monthTab.SelectedIndex)
             main.miToggleToolBar.PerformClick()
             main.miToggleStatusBar.PerformClick()

@@ -266,6 +266,30 @@ Public Class BookingJobTests
         Assert.Equal({80.0, 150.0}, Rows("SELECT Deposite, Net_Due_Charge FROM CONTRACT")(0).ItemArray)
     End Sub
 
+    ' A lower price in an edited booking leaves money to give back: Refund... pays it out and
+    ' Save records it as a negative payment with the contract's deposit lowered.
+    <Fact>
+    Public Sub RefundAfterALowerPrice()
+        Booked()
+        Using main As New Form1
+            main.Show()
+            Click(main)
+            Drive(Of dialogIssueVehicle)(
+                Sub(dlg)
+                    Handle(dlg, "btnEdit_Click")
+                    dlg.txtAgPrice.Text = "50"
+                    Handle(dlg, "txtAgPrice_LostFocus")
+                    Assert.Equal({"57.5", "-42.5", "Refund..."}, {dlg.txtTotal.Text, dlg.txtDue.Text, dlg.btnPayment.Text})
+                    Pay(dlg, "CASH", "42.5")
+                    Answer(Ok)
+                    Handle(dlg, "btnSave_Click")
+                End Sub)
+            main.miEditReservation.PerformClick()
+        End Using
+        Assert.Equal({57.5, 57.5, 0.0}, Rows("SELECT Total_Charge, Deposite, Net_Due_Charge FROM CONTRACT")(0).ItemArray)
+        Assert.Equal({-42.5, "CASH", "Amount Refunded"}, Rows("SELECT Payment, Dep_Type, Details FROM PAYMENT_DETAILS WHERE Payment_ID = 'PAY00002'")(0).ItemArray)
+    End Sub
+
     ' Edit Booking (menu, then toolbar) loads the clicked booking; Revert puts back what Edit
     ' found; new dates keep the number, a new class renumbers it with its payment and expense.
     <Fact>

@@ -136,9 +136,11 @@ Public Class BookingJobTests
         End Using
     End Sub
 
+    ' The customer already has a booking, so the new one is the class's next number.
     <Fact>
     Public Sub NewBookingFromAnEmptyPlannerCellWithAFoundCustomerAndVisaDeposit()
-        Master("INSERT INTO CUSTOMER (Business_ID, Cust_ID, Cust_Name, Cust_Phone, Cust_Adrs, Cust_PassportNo, Cust_DrLicenseNo, Del_Flag) VALUES ('CRM001', 'CID0001', 'Al', '1', 'R', 'P', 'L', 'N')")
+        Master("INSERT INTO CUSTOMER (Business_ID, Cust_ID, Cust_Name, Cust_Phone, Cust_Adrs, Cust_PassportNo, Cust_DrLicenseNo, Del_Flag) VALUES ('CRM001', 'CID0001', 'Al', '1', 'R', 'P', 'L', 'N')",
+               "INSERT INTO CONTRACT (Business_ID, Cont_ID, Cust_ID, Car_Num_Plate, Cont_Start, Cont_End, Del_Flag) VALUES ('CRM001', 'A1001', 'CID0001', 'X1', CDate('" & D(Day1.AddDays(5)) & "'), CDate('" & D(Day1.AddDays(6)) & "'), 'N')")
         Shown.Clear()
         Using main As New Form1
             main.Show()
@@ -167,10 +169,10 @@ Public Class BookingJobTests
                 End Sub)
             main.popNewRes.PerformClick()
             Assert.Equal({"Data Saved Successfully..."}, Shown)
-            Assert.Equal({"A1001", "CID0001", 115.0, "VISA", 0.0}, Rows("SELECT Cont_ID, Cust_ID, Deposite, Deposite_Type, Net_Due_Charge FROM CONTRACT")(0).ItemArray)
+            Assert.Equal({"CID0001", 115.0, "VISA", 0.0}, Rows("SELECT Cust_ID, Deposite, Deposite_Type, Net_Due_Charge FROM CONTRACT WHERE Cont_ID = 'A1002'")(0).ItemArray)
             Assert.Equal({"PAY00001", 115.0, "VISA"}, Rows("SELECT Payment_ID, Payment, Dep_Type FROM PAYMENT_DETAILS")(0).ItemArray)
-            Assert.Equal({"Credit Card Commission", 3.45, "A1001", "PAY00001"}, Rows("SELECT Expns_Type, Expns_Cost, Cont_ID, Payment_ID FROM DTL_EXPENSE")(0).ItemArray)
-            Assert.Equal("Al", main.Controls.Find("0-A1001-B", True).Single().Text)
+            Assert.Equal({"Credit Card Commission", 3.45, "A1002", "PAY00001"}, Rows("SELECT Expns_Type, Expns_Cost, Cont_ID, Payment_ID FROM DTL_EXPENSE")(0).ItemArray)
+            Assert.Equal("Al", main.Controls.Find("1-A1002-B", True).Single().Text)
         End Using
     End Sub
 

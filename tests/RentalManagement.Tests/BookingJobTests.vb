@@ -52,9 +52,13 @@ Public Class BookingJobTests
             "INSERT INTO DTL_EXPENSE (Business_ID, Expns_Id, Expns_Date, Expns_Type, Expns_Subtype, Expns_Cost, Car_Num_Plate, Cont_ID, Payment_ID, PaymentType) VALUES ('CRM001', 'EXP0000001', CDate('" & D(Day1) & "'), 'Credit Card Commission', 'Others', 3, 'X1', 'A1001', 'PAY00001', 'VISA')"}.Concat(rows).ToArray())
     End Sub
 
-    ' A control's own mouse event, as the mouse raises it.
+    ' A control's own event (Click, MouseHover...), as the mouse raises it.
+    Private Shared Sub Raise(ByVal target As Control, ByVal name As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod("On" & name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(target, New Object() {e})
+    End Sub
+
     Private Shared Sub Mouse(ByVal target As Control, ByVal name As String, Optional ByVal x As Integer = 5)
-        GetType(Control).GetMethod("On" & name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(target, New Object() {New MouseEventArgs(MouseButtons.Left, 1, x, 5, 0)})
+        Raise(target, name, New MouseEventArgs(MouseButtons.Left, 1, x, 5, 0))
     End Sub
 
     ' The booking label dragged by the mouse: from its middle, or from its right edge.
@@ -347,7 +351,7 @@ Public Class BookingJobTests
             main.Show()
             Dim label As Label = Click(main)
             Assert.True(main.ToolBar1.Buttons(4).Enabled AndAlso main.ToolBar1.Buttons(7).Enabled AndAlso main.miCutReservation.Enabled AndAlso main.miDeleteReservation.Enabled)
-            GetType(Control).GetMethod("OnMouseHover", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(label, New Object() {EventArgs.Empty})
+            Raise(label, "MouseHover", EventArgs.Empty)
             Assert.StartsWith("Booking person: Al Start Date: " & Day1.ToString, main.StatusBar1.Panels(1).Text)
             main.ToolBar1.Buttons(3).Pushed = True
             Drag(main, 26, 26)
@@ -373,12 +377,12 @@ Public Class BookingJobTests
             main.Show()
             Click(main)
             main.miCutReservation.PerformClick()
-            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main.Controls.Find(cell(2, 10), True).Single(), New Object() {EventArgs.Empty})
+            Raise(main.Controls.Find(cell(2, 10), True).Single(), "Click", EventArgs.Empty)
             main.miPasteReservation.PerformClick()
             Assert.Equal({"X2", Day1.AddDays(8), Day1.AddDays(10)}, place())
             Click(main)
             Toolbar(main, 4)
-            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main.Controls.Find(cell(1, 20), True).Single(), New Object() {EventArgs.Empty})
+            Raise(main.Controls.Find(cell(1, 20), True).Single(), "Click", EventArgs.Empty)
             Toolbar(main, 6)
             Assert.Equal({"X1", Day1.AddDays(18), Day1.AddDays(20)}, place())
             Click(main)
@@ -437,30 +441,31 @@ Public Class BookingJobTests
     Public Sub GridTabsListTheirRows()
         Dim today As Date = Date.Today
         Dim contract = Function(id As String, start As Date, finish As Date) "INSERT INTO CONTRACT (Business_ID, Cont_ID, Cust_ID, Car_Num_Plate, Cont_Start, Cont_End, Del_Flag) VALUES ('CRM001', '" & id & "', 'CID0001', 'X1', CDate('" & D(start) & "'), CDate('" & D(finish) & "'), 'N')"
-        Booked(contract("A1002", today, today.AddDays(1)), contract("A1003", today.AddDays(-40), today),
+        Master(contract("A1002", today, today.AddDays(1)), contract("A1003", today.AddDays(-40), today), contract("A1004", today.AddDays(10), today.AddDays(12)),
                "INSERT INTO PRE_BOOKING (Business_ID, PreBook_ID, Cust_ID, Car_type, PreBook_Start, PreBook_End, AgPrice_Period, Del_Flag) VALUES ('CRM001', 'PBN0001', 'CID0002', 'Van', CDate('" & D(today.AddDays(3)) & "'), CDate('" & D(today.AddDays(4)) & "'), 90, 'N')",
                "INSERT INTO CUSTOMER (Business_ID, Cust_ID, Cust_Name, PreBook_ID, Del_Flag) VALUES ('CRM001', 'CID0002', 'Pre', 'PBN0001', 'N')")
         Dim ids = Function(grid As DataGrid) String.Join(" ", CType(grid.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(2)) & ">" & CStr(r(3))))
-        Dim span = Function(start As Date, finish As Date) CStr(start) & ">" & CStr(finish)
+        Dim span = Function(start As Integer, finish As Integer) CStr(today.AddDays(start)) & ">" & CStr(today.AddDays(finish))
         Using main As New Form1
             main.Show()
             main.reportsTab.SelectedIndex = 1
-            Assert.Equal(span(today, today.AddDays(1)), ids(main.dgTodayIssue))
-            Answer(Pick(Day1))
+            Assert.Equal(span(0, 1), ids(main.dgTodayIssue))
+            Answer(Pick(today.AddDays(10)))
             Handle(main, "btnTodayIssue_Click")
-            Assert.Equal(span(Day1, Day1.AddDays(2)), ids(main.dgTodayIssue))
+            Assert.Equal(span(10, 12), ids(main.dgTodayIssue))
             main.reportsTab.SelectedIndex = 2
-            Assert.Equal(span(today.AddDays(-40), today), ids(main.dgTodayReturn))
-            Answer(Pick(Day1.AddDays(2)))
+            Assert.Equal(span(-40, 0), ids(main.dgTodayReturn))
+            Answer(Pick(today.AddDays(12)))
             Handle(main, "btnTodayReturn_Click")
-            Assert.Equal(span(Day1, Day1.AddDays(2)), ids(main.dgTodayReturn))
+            Assert.Equal(span(10, 12), ids(main.dgTodayReturn))
             main.reportsTab.SelectedIndex = 3
-            Assert.Equal(3, CType(main.dgRentOut.DataSource, DataTable).Rows.Count)
+            Assert.Contains(span(0, 1), ids(main.dgRentOut))
+            Assert.Contains(span(-40, 0), ids(main.dgRentOut))
             Answer(Pick(today.AddDays(-45)))
             Handle(main, "btnRentOutStart_Click")
             Answer(Pick(today.AddDays(-35)))
             Handle(main, "btnRentOutEnDt_Click")
-            Assert.Equal(span(today.AddDays(-40), today), ids(main.dgRentOut))
+            Assert.Equal(span(-40, 0), ids(main.dgRentOut))
             main.cbShowAll.Checked = True
             Assert.Equal(3, CType(main.dgRentOut.DataSource, DataTable).Rows.Count)
             main.reportsTab.SelectedIndex = 4

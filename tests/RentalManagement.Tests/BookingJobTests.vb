@@ -243,33 +243,40 @@ Public Class BookingJobTests
         Assert.Equal("Y", Scalar("SELECT Del_Flag FROM PRE_BOOKING"))
     End Sub
 
-    ' Make Payments in a booking edited from the popup: a payment row clicked, its amount changed and Edit.
+    ' Make Payments in a booking edited from the popup: the payment row clicked, its amount or
+    ' card changed and Edit, which keeps the card-commission expense in step (updated, dropped
+    ' for cash, added again for a card) and the contract's deposit and amount due.
     <Fact>
     Public Sub PaymentRowIsEditedWithItsCommissionAndTheContract()
         Booked()
+        Dim commission = Function() Rows("SELECT Expns_Id, Expns_Cost FROM DTL_EXPENSE").Cast(Of DataRow)().Select(Function(r) r(0) & "=" & Math.Round(CDbl(r(1)), 2)).SingleOrDefault()
         Using main As New Form1
             main.Show()
             Click(main)
             Drive(Of dialogIssueVehicle)(
                 Sub(dlg)
                     Handle(dlg, "btnEdit_Click")
-                    Answer(Sub(f)
-                               Dim p As frmPay = CType(f, frmPay)
-                               Handle(p, "dgPayDtl_Click")
-                               Assert.Equal({"100", "VISA"}, {p.txtAmount.Text, p.lblPayment.Text})
-                               p.txtAmount.Text = "80"
-                               Handle(p, "btnEdit_Click")
-                               f.DialogResult = DialogResult.OK
-                           End Sub)
-                    Handle(dlg, "btnPayment_Click")
-                    Assert.Equal({"80", "150"}, {dlg.txtDeposit.Text, dlg.txtDue.Text})
+                    For Each change In {"VISA 80", "CASH 80", "AMEX 50"}
+                        Answer(Sub(f)
+                                   Dim p As frmPay = CType(f, frmPay)
+                                   Handle(p, "dgPayDtl_Click")
+                                   p.lbPaymentType.SelectedItem = change.Split(" "c)(0)
+                                   p.txtAmount.Text = change.Split(" "c)(1)
+                                   Handle(p, "btnEdit_Click")
+                                   f.DialogResult = DialogResult.OK
+                               End Sub)
+                        Handle(dlg, "btnPayment_Click")
+                        If change = "VISA 80" Then Assert.Equal("EXP0000001=2.4", commission())
+                        If change = "CASH 80" Then Assert.Null(commission())
+                    Next
+                    Assert.Equal({"50", "180"}, {dlg.txtDeposit.Text, dlg.txtDue.Text})
                 End Sub)
             RightClick(main, "0-A1001-B")
             main.popEditRes.PerformClick()
         End Using
-        Assert.Equal({80.0, 150.0, "VISA"}, Rows("SELECT Payment, Amount, Dep_Type FROM PAYMENT_DETAILS")(0).ItemArray)
-        Assert.Equal(2.4, CDbl(Scalar("SELECT Expns_Cost FROM DTL_EXPENSE")), 6)
-        Assert.Equal({80.0, 150.0}, Rows("SELECT Deposite, Net_Due_Charge FROM CONTRACT")(0).ItemArray)
+        Assert.Equal({50.0, 180.0, "AMEX"}, Rows("SELECT Payment, Amount, Dep_Type FROM PAYMENT_DETAILS")(0).ItemArray)
+        Assert.Equal("EXP0000001=2", commission())
+        Assert.Equal({50.0, 180.0}, Rows("SELECT Deposite, Net_Due_Charge FROM CONTRACT")(0).ItemArray)
     End Sub
 
     ' A lower price in an edited booking leaves money to give back: Refund... pays it out and

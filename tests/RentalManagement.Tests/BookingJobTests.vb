@@ -92,6 +92,8 @@ Public Class BookingJobTests
         GetType(ContextMenu).GetMethod("OnPopup", flags).Invoke(main.Popup, New Object() {EventArgs.Empty})
     End Sub
 
+    ' Edit > Booking...: Insert, class, car, dates, a new customer's details, partner, price and a
+    ' cash deposit; Save books the car and the planner shows the booking.
     <Fact>
     Public Sub NewBookingFromTheMenuWithANewCustomerAndCashDeposit()
         Master()
@@ -120,9 +122,7 @@ Public Class BookingJobTests
                     dlg.cboxPartner.SelectedIndex = 0
                     dlg.txtAgPrice.Text = "200"
                     Handle(dlg, "txtAgPrice_LostFocus")
-                    Assert.Equal("20", dlg.txtTax.Text)
-                    Assert.Equal("10", dlg.txtLoclTax.Text)
-                    Assert.Equal("230", dlg.txtTotal.Text)
+                    Assert.Equal({"20", "10", "230"}, {dlg.txtTax.Text, dlg.txtLoclTax.Text, dlg.txtTotal.Text})
                     dlg.txtDlvPlace.Text = "Airport"
                     Pay(dlg, "CASH", "100")
                     Assert.Equal("130", dlg.txtDue.Text)

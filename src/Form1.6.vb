@@ -283,7 +283,7 @@ Partial Public Class Form1
             Dim num_plate_car As String
             Dim type As String
             Dim type_car As String
-            Dim msg As String
+            Dim msg As String = (pn + 1).ToString ' row pn of dsCar is the button named "plate@" & pn + 1
             Dim j As Int32 = 1
             For Each ctl2 In pnl.Controls
                 If TypeOf ctl2 Is Button Then

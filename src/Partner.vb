@@ -84,7 +84,7 @@ Public Class Partner
     ''' </summary>
     Private currentOperation As String = "nothing"
     Private p_ID As String
-    Private p_Count As Integer = 0
+    Private p_Count As Integer = 1
     Private p_name As String
     Private p_contact As String
     Private p_Commisn As String
@@ -196,7 +196,7 @@ Public Class Partner
     ''' <summary>
     ''' Builds the numeric part of a new partner ID from the last ID in ds, padding to three digits.
     ''' For example, last ID "PRT007" gives "007", then 8, then "008"; 12 gives "012". Values of
-    ''' 1000 and up get no padding. With count 0, p_Count is left as it is and padded the same way.
+    ''' 1000 and up get no padding. With count 0, p_Count keeps its start value 1, giving "001".
     ''' </summary>
     Public Function IDString(ByVal count As Int32)
         Dim strTemp As String

@@ -660,6 +660,9 @@ Public Class Vehicle
 
         Dim contrl As Control
         Dim txt As TextBox
+        For Each contrl In gboxVehDtl.Controls ' a field the car leaves empty must not keep what was typed
+            If TypeOf contrl Is TextBox Then contrl.Text = ""
+        Next
 
         If currentOperation = "edit" Then
 
@@ -828,6 +831,9 @@ Public Class Vehicle
                     Else
                         currentIndex = selectedIndex
                         btnEdit.Enabled = True
+                        For Each contr As Control In gboxVehDtl.Controls ' a field the chosen car leaves empty must not keep the last car's value
+                            If TypeOf contr Is TextBox Then contr.Text = ""
+                        Next
 
                         If Not IsDBNull(dsFind.Tables(0).Rows(selectedIndex).Item("Car Number Plate")) Then
                             txtNumber.Text = dsFind.Tables(0).Rows(selectedIndex).Item("Car Number Plate")

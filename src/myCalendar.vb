@@ -19,6 +19,7 @@ Public Class myCalendar
         Label1.Text = Date.Today.ToShortDateString()
         Calendar1.Dock = DockStyle.Fill
         Calendar1.MaxSelectionCount = 1
+        Calendar1.Font = New Font(FontFamily.GenericSansSerif, 8) ' Mono draws no day numbers in the default 8.25pt font
         Controls.Add(Calendar1)
         Controls.Add(Label1)
         ClientSize = New Size(Calendar1.SingleMonthSize.Width, Calendar1.SingleMonthSize.Height + 23)

@@ -89,14 +89,19 @@ Public Class AdminJobTests
                        Handle(v, "btnPrev_Click")
                        Assert.Equal("X1", v.txtNumber.Text)
                        Handle(v, "btnInsert_Click")
-                       v.txtBrand.Text = "Van" : v.txtNumber.Text = "x1"
+                       v.txtBrand.Text = "Van" : v.txtNumber.Text = "x1" : v.txtPower.Text = "999"
                        Answer(Ok)
                        Handle(v, "btnSave_Click")
                        Handle(v, "btnRevert_Click")
+                       Assert.Equal({"X1", ""}, {v.txtNumber.Text, v.txtPower.Text})
                        v.txtSearch.Text = "Y"
                        Answer(Yes)
                        Handle(v, "btnFind_Click")
-                       Assert.Equal("Sedan", v.txtBrand.Text)
+                       Assert.Equal({"Sedan", "1600"}, {v.txtBrand.Text, v.txtPower.Text})
+                       v.txtSearch.Text = "X"
+                       Answer(Yes)
+                       Handle(v, "btnFind_Click")
+                       Assert.Equal({"Van", ""}, {v.txtBrand.Text, v.txtPower.Text})
                        v.Close()
                    End Sub)
             Handle(main, "miVehicle_Click")

@@ -214,7 +214,7 @@ Public Class frmCustomer_Grid
     End Sub
     Function IDString(ByVal count As Integer, ByVal digits As Integer)
         Dim i As Integer = 0
-        Dim id As Integer = 0, y As Integer = 1
+        Dim id As Integer = 1, y As Integer = 1
         Dim resultID As String = ""
         If (count = 0) Then
             y = 1

@@ -166,33 +166,34 @@ Public Class AdminJobTests
 
     <Fact>
     Public Sub CustomerSearchInsertEditDelete()
-        FreshDatabase(Customer, Contract)
+        FreshDatabase(Contract)
         Shown.Clear()
         Using c As New frmCustomer_Grid
             c.Show()
-            Handle(c, "btnInsert_Click")
-            c.txtName.Text = "Cy" : c.txtPhone.Text = "777"
-            Answer(Ok)
-            Handle(c, "btnSave_Click")
-            c.txtSearch.Text = "Cy"
+            For Each name As String In {"Bo", "Cy"}
+                Handle(c, "btnInsert_Click")
+                c.txtName.Text = name : c.txtPhone.Text = "777"
+                Answer(Ok)
+                Handle(c, "btnSave_Click")
+            Next
+            Assert.Equal({"CID0001", "CID0002"}, Rows("SELECT Cust_ID FROM CUSTOMER ORDER BY Cust_ID").Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+            c.txtSearch.Text = "Bo"
             Assert.Equal(1, c.lviewCustomer.Items.Count)
             c.lviewCustomer.Items(0).Selected = True
             Handle(c, "btnEdit_Click")
             c.txtAdrs.Text = "Hill Rd"
             Answer(Ok)
             Handle(c, "btnSave_Click")
-            Dim id As String = CStr(Scalar("SELECT Cust_ID FROM CUSTOMER WHERE Cust_Name = 'Cy'"))
-            Assert.StartsWith("CID", id)
-            Assert.Equal("Hill Rd", Scalar("SELECT Cust_Adrs FROM CUSTOMER WHERE Cust_ID = '" & id & "'"))
-            Answer(Yes)
-            Handle(c, "btnDelete_Click")
-            Assert.Equal("Y", Scalar("SELECT Del_Flag FROM CUSTOMER WHERE Cust_ID = '" & id & "'"))
-            c.txtSearch.Text = "Bo"
+            Assert.Equal("Hill Rd", Scalar("SELECT Cust_Adrs FROM CUSTOMER WHERE Cust_ID = 'CID0001'"))
             c.lviewCustomer.Items(0).Selected = True
             Answer(Ok)
             Handle(c, "btnDelete_Click")
-            Assert.Equal("N", Scalar("SELECT Del_Flag FROM CUSTOMER WHERE Cust_ID = 'CID0001'"))
             Assert.Equal("Can not delete Customer! There is 1 booking(s) for this customer", Shown.Last())
+            c.txtSearch.Text = "Cy"
+            c.lviewCustomer.Items(0).Selected = True
+            Answer(Yes)
+            Handle(c, "btnDelete_Click")
+            Assert.Equal({"N", "Y"}, Rows("SELECT Del_Flag FROM CUSTOMER ORDER BY Cust_ID").Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
         End Using
     End Sub
 

@@ -282,7 +282,7 @@ Public Class Vehicle
                             strCmd = strCmd & ",Del_Flag ='N'"
                         End If
 
-                        strCmd = strCmd & " where Car_Num_Plate = '" & carNumber & "' and Business_Id = '" & strID & "' "
+                        strCmd = strCmd & " where Car_Num_Plate = '" & carNumPlate & "' and Business_Id = '" & strID & "' "
 
                         objCon.nonQuery = strCmd
                         objCon.CRM_Save()

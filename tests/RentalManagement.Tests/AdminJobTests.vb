@@ -110,6 +110,7 @@ Public Class AdminJobTests
                        Dim v As Vehicle = CType(d, Vehicle)
                        Handle(v, "btnEdit_Click")
                        v.txtNumber.Text = "X9"
+                       Handle(v, "txtNumber_GotFocus")
                        v.cBoxAvailable.Checked = False
                        Answer(Ok)
                        Handle(v, "btnSave_Click")

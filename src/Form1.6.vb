@@ -236,6 +236,7 @@ Partial Public Class Form1
             SelectCar()
             If (_dsTemp.Tables(0).Rows.Count < dsCar.Tables(0).Rows.Count) Then
                 If (dsCar.Tables(0).Rows.Count > 0) Then
+                    UpdateVehicle() ' a car renamed in the same visit keeps its row; Addcars then adds the new ones
 
                     Dim length1 As Int32, cnt As Int32
                     length1 = dsCar.Tables(0).Rows.Count - _dsTemp.Tables(0).Rows.Count

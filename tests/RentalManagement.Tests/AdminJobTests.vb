@@ -88,12 +88,18 @@ Public Class AdminJobTests
                        Assert.Equal(#3/1/2026#, CDate(v.txtInsStart.Text))
                        Handle(v, "btnPrev_Click")
                        Assert.Equal("X1", v.txtNumber.Text)
+                       Handle(v, "btnEdit_Click")
+                       v.txtNumber.Text = "X9"
+                       Handle(v, "txtNumber_GotFocus")
+                       v.cBoxAvailable.Checked = False
+                       Answer(Ok)
+                       Handle(v, "btnSave_Click")
                        Handle(v, "btnInsert_Click")
-                       v.txtBrand.Text = "Van" : v.txtNumber.Text = "x1" : v.txtPower.Text = "999"
+                       v.txtBrand.Text = "Van" : v.txtNumber.Text = "y2" : v.txtPower.Text = "999"
                        Answer(Ok)
                        Handle(v, "btnSave_Click")
                        Handle(v, "btnRevert_Click")
-                       Assert.Equal({"X1", ""}, {v.txtNumber.Text, v.txtPower.Text})
+                       Assert.Equal({"X9", ""}, {v.txtNumber.Text, v.txtPower.Text})
                        v.txtSearch.Text = "Y"
                        Answer(Yes)
                        Handle(v, "btnFind_Click")
@@ -105,26 +111,14 @@ Public Class AdminJobTests
                        v.Close()
                    End Sub)
             Handle(main, "miVehicle_Click")
-            Assert.Equal("Sedan#Y2#", main.Controls.Find("Y2@2", True).First().Text)
-            Answer(Sub(d)
-                       Dim v As Vehicle = CType(d, Vehicle)
-                       Handle(v, "btnEdit_Click")
-                       v.txtNumber.Text = "X9"
-                       Handle(v, "txtNumber_GotFocus")
-                       v.cBoxAvailable.Checked = False
-                       Answer(Ok)
-                       Handle(v, "btnSave_Click")
-                       v.Close()
-                   End Sub)
-            Handle(main, "miVehicle_Click")
-            Assert.Equal("Van#X9#", main.Controls.Find("X9@1", True).First().Text)
+            Assert.Equal({"Van#X9#", "Sedan#Y2#"}, {main.Controls.Find("X9@1", True).First().Text, main.Controls.Find("Y2@2", True).First().Text})
             Dim car As DataRow = Rows("SELECT Car_Type, Engn_Pwr, Cost, Deposit, No_pmt, Pay_Amt, Insurance_Start, Insurance_End, Dt_Purchase, Dt_License, Del_Flag FROM MST_CAR WHERE Car_Num_Plate = 'Y2'")(0)
             Assert.Equal(New Object() {"Sedan", "1600", 20000.0, 500.0, 12.0, 900.0, #3/1/2026#, #3/1/2027#, #2/15/2026#, #2/20/2026#, "N"}, car.ItemArray)
             Assert.Equal("Y", Scalar("SELECT Del_Flag FROM MST_CAR WHERE Car_Num_Plate = 'X9'"))
             For Each table As String In {"CONTRACT", "PAYMENT_DETAILS", "DTL_EXPENSE"}
                 Assert.Equal("X9", Scalar("SELECT Car_Num_Plate FROM " & table))
             Next
-            Assert.Equal({"Data Saved Successfully...", "Duplicate Car Number!", "Data Saved Successfully..."}, Shown.ToArray())
+            Assert.Equal({"Data Saved Successfully...", "Data Saved Successfully...", "Duplicate Car Number!"}, Shown.ToArray())
         End Using
     End Sub
 

@@ -236,6 +236,7 @@ Partial Public Class Form1
             SelectCar()
             If (_dsTemp.Tables(0).Rows.Count < dsCar.Tables(0).Rows.Count) Then
                 If (dsCar.Tables(0).Rows.Count > 0) Then
+                    UpdateVehicle() ' a car renamed in the same visit keeps its row; Addcars then adds the new ones
 
                     Dim length1 As Int32, cnt As Int32
                     length1 = dsCar.Tables(0).Rows.Count - _dsTemp.Tables(0).Rows.Count
@@ -283,7 +284,7 @@ Partial Public Class Form1
             Dim num_plate_car As String
             Dim type As String
             Dim type_car As String
-            Dim msg As String
+            Dim msg As String = (pn + 1).ToString ' row pn of dsCar is the button named "plate@" & pn + 1
             Dim j As Int32 = 1
             For Each ctl2 In pnl.Controls
                 If TypeOf ctl2 Is Button Then

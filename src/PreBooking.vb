@@ -639,7 +639,7 @@ Public Class PreBooking
                 Else : txtDlvplace.Clear()
                 End If
                 If Not IsDBNull(dgPreBooking.Item(rowSelected, 10)) Then
-                    dtpTime.Text = CStr(dgPreBooking.Item(rowSelected, 10))
+                    dtpTime.Value = dgPreBooking.Item(rowSelected, 10)
                 Else
                     dtpTime.Text = "00:00:00.000"
                 End If

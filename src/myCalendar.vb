@@ -19,6 +19,8 @@ Public Class myCalendar
         Label1.Text = Date.Today.ToShortDateString()
         Calendar1.Dock = DockStyle.Fill
         Calendar1.MaxSelectionCount = 1
+        ' Under Mono the default font (DejaVu Sans) is taller than a day cell and the days are not drawn.
+        Calendar1.Font = New Font("Arial", 8.25F)
         Controls.Add(Calendar1)
         Controls.Add(Label1)
         ClientSize = New Size(Calendar1.SingleMonthSize.Width, Calendar1.SingleMonthSize.Height + 23)

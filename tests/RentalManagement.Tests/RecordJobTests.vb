@@ -70,4 +70,131 @@ Public Class RecordJobTests
                       "Select end date", "Enter Customer Name"}, Shown)
         Assert.Equal(0L, Scalar("SELECT count(*) FROM PRE_BOOKING"))
     End Sub
+
+    <Fact>
+    Public Sub ExpenseInsertPickEditSearchDelete()
+        FreshDatabase("INSERT INTO MST_CAR (Business_ID, Car_Num_Plate, Car_Type, Del_Flag) VALUES ('CRM001', 'X1', 'Van', 'N')")
+        Dim day As Date = Date.Today.AddDays(-3)
+        Using form As New frmExpense
+            form.Show()
+            Handle(form, "btnInsert_Click")
+            Answer(Pick(day))
+            Handle(form, "btnDate_Click")
+            Answer(Sub(f) CType(f, frmFindCarNumber).btnSelect.PerformClick())
+            Handle(form, "btnCarNumber_Click")
+            form.rbtnIns.Checked = True
+            form.rbtnLabour.Checked = True
+            form.txtValue.Text = "45.5"
+            form.txtSupplier.Text = "Garage"
+            Answer(Ok)
+            Handle(form, "btnSave_Click")
+            Dim saved As DataRow = Rows("SELECT Expns_Id, Expns_Date, Car_Num_Plate, Expns_Type, Expns_Subtype, Expns_Cost, Supplier FROM DTL_EXPENSE")(0)
+            Assert.StartsWith("EXP", CStr(saved(0)))
+            Assert.Equal({day, "X1", "Insurance", "Labour", 45.5, "Garage"}, saved.ItemArray.Skip(1))
+
+            form.dgExpense.CurrentRowIndex = 0
+            Handle(form, "dgExpense_Click")
+            Assert.Equal("X1", form.txtNumPlate.Text)
+            Assert.True(form.rbtnIns.Checked AndAlso form.rbtnLabour.Checked)
+            Handle(form, "btnEdit_Click")
+            form.txtValue.Text = "50"
+            Answer(Ok)
+            Handle(form, "btnSave_Click")
+            Assert.Equal(50.0, Scalar("SELECT Expns_Cost FROM DTL_EXPENSE"))
+
+            Dim found As Func(Of RadioButton, String, Integer) =
+                Function(by, text)
+                    by.Checked = True
+                    form.txtSearch.Text = text
+                    Return CType(form.dgExpense.DataSource, DataTable).Rows.Count
+                End Function
+            Assert.Equal({1, 0, 1, 0, 1, 0}, {found(form.rbtnCost, "50"), found(form.rbtnCost, "51"), found(form.rbtnExpense, "insur"),
+                                             found(form.rbtnExpense, "Road"), found(form.rbtnCarNumber, "X1"), found(form.rbtnCarNumber, "Z9")})
+            form.txtSearch.Text = ""
+            Answer(Yes)
+            Handle(form, "btnDelete_Click")
+            Assert.Equal("Y", Scalar("SELECT Del_Flag FROM DTL_EXPENSE"))
+            Assert.Equal(0, CType(form.dgExpense.DataSource, DataTable).Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MiscTransactionInsertEditDeleteFind()
+        FreshDatabase()
+        Dim day As Date = Date.Today.AddDays(-3)
+        Using form As New frmMiscTrans
+            form.Show()
+            ' On the empty table max() is DBNull: connect shows the cast error, and the ID is 1.
+            Dim add As Action(Of Date, String) =
+                Sub(d, text)
+                    Handle(form, "btnInsert_Click")
+                    Answer(If(form.lvTrans.Items.Count = 0, {Pick(d), Ok}, {Pick(d)}))
+                    Handle(form, "btnDate_Click")
+                    form.txtAmount.Text = "12.5"
+                    form.txtDesc.Text = text
+                    Handle(form, "btnSave_Click")
+                End Sub
+            add(day, "Fuel")
+            add(day.AddDays(1), "Wash")
+            Assert.Equal({"2", "1"}, form.lvTrans.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            Assert.Equal(day, Scalar("SELECT Dt_trans FROM TRANSACTIONS WHERE Trans_ID = 1"))
+
+            form.lvTrans.SelectedItems.Clear()
+            form.lvTrans.Items(1).Selected = True
+            form.txtAmount.Text = "20"
+            Handle(form, "btnSave_Click")
+            Assert.Equal(20.0, Scalar("SELECT Amount FROM TRANSACTIONS WHERE Trans_ID = 1"))
+            Answer(Yes)
+            Handle(form, "btnDelete_Click")
+            Assert.Equal(2L, Scalar("SELECT Trans_ID FROM TRANSACTIONS"))
+
+            add(day, "Oil")
+            Assert.Equal(3L, Scalar("SELECT max(Trans_ID) FROM TRANSACTIONS"))
+            form.lvTrans.SelectedItems.Clear()
+            Answer(Pick(day.AddDays(1)))
+            Handle(form, "btnSearchDate_Click")
+            Assert.Equal("Wash", form.lvTrans.SelectedItems(0).SubItems(3).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BookingsListDatesSearchesAndAgreement()
+        FreshDatabase("INSERT INTO CUSTOMER (Cust_ID, Cust_Name) VALUES ('CID0001', 'Bo'), ('CID0002', 'Cy')",
+                      "INSERT INTO MST_CAR (Car_Num_Plate, Car_Type) VALUES ('X1', 'Van'), ('Y2', 'Bus')",
+                      "INSERT INTO MST_PARTNER (prtnr_ID, prtnr_Name) VALUES ('PRT001', 'Ann')",
+                      "INSERT INTO CONTRACT (Cont_ID, Cust_ID, Car_Num_Plate, prtnr_ID, Cont_Start, Cont_End, Del_Flag) VALUES ('A1001', 'CID0001', 'X1', 'PRT001', CDate('3/1/2026'), CDate('3/4/2026'), 'N')",
+                      "INSERT INTO CONTRACT (Cont_ID, Cust_ID, Car_Num_Plate, Cont_Start, Cont_End, Del_Flag) VALUES ('B1002', 'CID0002', 'Y2', CDate('6/1/2026'), CDate('6/4/2026'), 'N')")
+        Using list As New frmBookingsList
+            list.Show()
+            Dim grid As DataGrid = Field(list, "dglist")
+            Dim ids As Func(Of String) = Function() String.Join(" ", CType(grid.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r(0)).OrderBy(Function(id) id))
+            Assert.Equal("A1001 B1002", ids())
+            Answer(Pick(#5/1/2026#))
+            Handle(list, "btnFrom_Click")
+            Assert.Equal("B1002", ids())
+            Answer(Pick(#5/31/2026#))
+            Handle(list, "btnTo_Click")
+            Assert.Equal("", ids())
+            Handle(list, "btnShowAll_Click")
+            Assert.Equal("A1001 B1002", ids())
+            Dim search As Func(Of RadioButton, String, String) =
+                Function(by, text)
+                    by.Checked = True
+                    list.txtSearch.Text = text
+                    Handle(list, "btnSearch_Click")
+                    Return ids()
+                End Function
+            Assert.Equal({"B1002", "A1001", "B1002", "A1001", "B1002", "A1001"},
+                         {search(list.rbtnClass, "B"), search(list.rbtnCont, "1001"), search(list.rbtnCarType, "bus"),
+                          search(list.rbtnCarNumber, "X1"), search(list.rbtnCustName, "cy"), search(list.rbtnPartner, "ann")})
+
+            Handle(list, "btnShowAll_Click")
+            grid.CurrentRowIndex = CType(grid.DataSource, DataTable).Rows.IndexOf(CType(grid.DataSource, DataTable).Select("Cont_ID = 'B1002'")(0))
+            Handle(list, "dglist_DoubleClick")
+            Using viewer As frmReportViewer = Application.OpenForms.OfType(Of frmReportViewer).Single()
+                Dim report As CRSample = viewer.crv.ReportSource
+                Assert.Contains("'B1002'", report.RecordSelectionFormula)
+            End Using
+        End Using
+    End Sub
 End Class

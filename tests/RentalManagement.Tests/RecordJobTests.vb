@@ -197,4 +197,61 @@ Public Class RecordJobTests
             End Using
         End Using
     End Sub
+
+    <Fact>
+    Public Sub NewIdsFollowTheHighestStored()
+        FreshDatabase("INSERT INTO MST_CAR (Business_ID, Car_Num_Plate, Car_Type, Del_Flag) VALUES ('CRM001', 'X1', 'Van', 'N')",
+                      "INSERT INTO CUSTOMER (Business_ID, Cust_ID, Cust_Name) VALUES ('CRM001', 'CID0009', 'Al')",
+                      "INSERT INTO PRE_BOOKING (Business_ID, PreBook_ID, Cust_ID, Del_Flag) VALUES ('CRM001', 'PBN0009', 'CID0009', 'Y')",
+                      "INSERT INTO DTL_EXPENSE (Business_ID, Expns_Id, Car_Num_Plate, Expns_Cost) VALUES ('CRM001', 'EXP0000041', 'X1', 1)")
+        Using form As New PreBooking
+            form.Show()
+            Handle(form, "btnInsert_Click")
+            form.txtStart.Text = Date.Today.ToShortDateString()
+            form.txtEnd.Text = Date.Today.AddDays(1).ToShortDateString()
+            form.cboxCarType.SelectedIndex = 0
+            form.txtCustomer.Text = "Bo"
+            Answer(Ok)
+            Handle(form, "btnSave_Click")
+        End Using
+        Assert.Equal("CID0010", Scalar("SELECT Cust_ID FROM PRE_BOOKING WHERE PreBook_ID = 'PBN0010'"))
+        Using form As New frmExpense
+            form.Show()
+            Handle(form, "btnInsert_Click")
+            form.txtDate.Text = Date.Today.ToShortDateString()
+            form.txtNumPlate.Text = "X1"
+            form.txtValue.Text = "2"
+            Answer(Ok)
+            Handle(form, "btnSave_Click")
+        End Using
+        Assert.Equal(2.0, Scalar("SELECT Expns_Cost FROM DTL_EXPENSE WHERE Expns_Id = 'EXP0000042'"))
+    End Sub
+
+    <Fact>
+    Public Sub ExpenseAndTransactionRefuseBadInputWithItsOwnMessage()
+        FreshDatabase()
+        Shown.Clear()
+        Using form As New frmExpense
+            form.Show()
+            Handle(form, "btnInsert_Click")
+            Answer(Ok, Ok, Ok)
+            Handle(form, "btnSave_Click")
+            form.txtDate.Text = Date.Today.ToShortDateString()
+            Handle(form, "btnSave_Click")
+            form.txtNumPlate.Text = "X1"
+            form.txtValue.Text = "4a"
+            Handle(form, "btnSave_Click")
+        End Using
+        Using form As New frmMiscTrans
+            form.Show()
+            Answer(Ok, Ok)
+            Handle(form, "btnSave_Click")
+            form.txtdate.Text = Date.Today.ToShortDateString()
+            form.txtAmount.Text = "x"
+            form.txtDesc.Text = "Fuel"
+            Handle(form, "btnSave_Click")
+        End Using
+        Assert.Equal({"Select Expense Date", "Select Car Number", "Enter a Valid Expense Cost", "Select Date", "Enter Valid Amount"}, Shown)
+        Assert.Equal(0L, Scalar("SELECT (SELECT count(*) FROM DTL_EXPENSE) + (SELECT count(*) FROM TRANSACTIONS)"))
+    End Sub
 End Class

@@ -12,6 +12,7 @@ Public Class RecordJobTests
     Public Sub PreBookingInsertEditDelete()
         FreshDatabase("INSERT INTO MST_CAR (Business_ID, Car_Num_Plate, Car_Type, Del_Flag) VALUES ('CRM001', 'X1', 'Van', 'N')")
         Dim start As Date = Date.Today.AddDays(2)
+        Dim joined As String = "SELECT b.PreBook_ID, b.PreBook_End, c.Cust_ID, c.Cust_Name FROM PRE_BOOKING b, CUSTOMER c WHERE c.Cust_ID = b.Cust_ID"
         Using form As New PreBooking
             form.Show()
             Handle(form, "btnInsert_Click")
@@ -24,7 +25,7 @@ Public Class RecordJobTests
             form.txtPhone.Text = "555"
             Answer(Ok)
             Handle(form, "btnSave_Click")
-            Dim saved As DataRow = Rows("SELECT b.PreBook_ID, b.PreBook_End, c.Cust_ID, c.Cust_Name FROM PRE_BOOKING b, CUSTOMER c WHERE c.Cust_ID = b.Cust_ID")(0)
+            Dim saved As DataRow = Rows(joined)(0)
             Assert.Equal("PBN0001", saved(0))
             Assert.Equal("CID0001", saved(2))
 
@@ -38,7 +39,7 @@ Public Class RecordJobTests
             Handle(form, "btnEnDate_Click")
             Answer(Ok)
             Handle(form, "btnSave_Click")
-            saved = Rows("SELECT b.PreBook_ID, b.PreBook_End, c.Cust_ID, c.Cust_Name FROM PRE_BOOKING b, CUSTOMER c WHERE c.Cust_ID = b.Cust_ID")(0)
+            saved = Rows(joined)(0)
             Assert.Equal("Bo", saved(3))
             Assert.Equal(start.AddDays(5), saved(1))
 

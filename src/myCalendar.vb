@@ -1,17 +1,12 @@
 ''' <summary>
-''' Date-picking dialog: a month of day buttons with the previous and next month. Label1 holds the
-''' picked date as short date text, and picking a day closes the dialog with DialogResult.Yes.
-''' (Mono's MonthCalendar draws no day numbers with this libgdiplus, so the month is drawn here.)
+''' Date-picking dialog. Label1 holds the picked date as short date text, and picking a date closes
+''' the dialog with DialogResult.Yes.
 ''' </summary>
 Public Class myCalendar
     Inherits System.Windows.Forms.Form
 
+    Public WithEvents Calendar1 As New MonthCalendar
     Public Label1 As New Label
-    Private lblMonth As New Label
-    Private WithEvents btnPrev As New Button
-    Private WithEvents btnNext As New Button
-    Private days(41) As Button
-    Private shown As New Date(Date.Today.Year, Date.Today.Month, 1)
 
     Public Sub New()
         MyBase.New()
@@ -20,50 +15,19 @@ Public Class myCalendar
         StartPosition = FormStartPosition.CenterParent
         MaximizeBox = False
         MinimizeBox = False
-        ClientSize = New Size(7 * 32, 8 * 26 + 23)
-        btnPrev.SetBounds(0, 0, 32, 24)
-        btnPrev.Text = "<"
-        btnNext.SetBounds(6 * 32, 0, 32, 24)
-        btnNext.Text = ">"
-        lblMonth.SetBounds(32, 0, 5 * 32, 24)
-        lblMonth.TextAlign = ContentAlignment.MiddleCenter
-        Label1.SetBounds(0, 8 * 26, 7 * 32, 23)
+        Label1.Dock = DockStyle.Bottom
         Label1.Text = Date.Today.ToShortDateString()
-        Controls.AddRange(New Control() {btnPrev, btnNext, lblMonth, Label1})
-        For n As Integer = 0 To 6
-            Controls.Add(New Label With {.Bounds = New Rectangle(n * 32, 26, 32, 24), .TextAlign = ContentAlignment.MiddleCenter,
-                                         .Text = Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortestDayNames(n)})
-        Next
-        For n As Integer = 0 To 41
-            days(n) = New Button With {.Bounds = New Rectangle((n Mod 7) * 32, (n \ 7 + 2) * 26, 32, 24)}
-            AddHandler days(n).Click, AddressOf day_Click
-            Controls.Add(days(n))
-        Next
-        ShowMonth()
+        Calendar1.Dock = DockStyle.Fill
+        Calendar1.MaxSelectionCount = 1
+        ' Under Mono the default font (DejaVu Sans) is taller than a day cell and the days are not drawn.
+        Calendar1.Font = New Font("Arial", 8.25F)
+        Controls.Add(Calendar1)
+        Controls.Add(Label1)
+        ClientSize = New Size(Calendar1.SingleMonthSize.Width, Calendar1.SingleMonthSize.Height + 23)
     End Sub
 
-    Private Sub ShowMonth()
-        lblMonth.Text = shown.ToString("MMMM yyyy")
-        For n As Integer = 0 To 41
-            Dim day As Date = shown.AddDays(n - shown.DayOfWeek)
-            days(n).Tag = day
-            days(n).Text = day.Day.ToString()
-            days(n).Visible = day.Month = shown.Month
-        Next
-    End Sub
-
-    Private Sub btnPrev_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPrev.Click
-        shown = shown.AddMonths(-1)
-        ShowMonth()
-    End Sub
-
-    Private Sub btnNext_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNext.Click
-        shown = shown.AddMonths(1)
-        ShowMonth()
-    End Sub
-
-    Private Sub day_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Label1.Text = CType(sender.Tag, Date).ToShortDateString()
+    Private Sub Calendar1_DateSelected(ByVal sender As Object, ByVal e As DateRangeEventArgs) Handles Calendar1.DateSelected
+        Label1.Text = e.Start.ToShortDateString()
         DialogResult = DialogResult.Yes
     End Sub
 End Class

@@ -177,7 +177,7 @@ Public Class CachedCRIncome
     End Property
 
     ''' <summary>
-    ''' Returns a new CRIncome on every call. Whether a cached one is reused is decided by the
+    ''' Returns a new CRIncomes on every call. Whether a cached one is reused is decided by the
     ''' caller of this method.
     ''' </summary>
     Public Overridable Function CreateReport() As CrystalDecisions.CrystalReports.Engine.ReportDocument Implements CrystalDecisions.ReportSource.ICachedReport.CreateReport

@@ -273,9 +273,8 @@ Partial Public Class Form1
                                         " WHERE  PRE_BOOKING.PreBook_Start > CDate('" & Date.Today.Date & "') " & _
                                         "AND  PRE_BOOKING.PreBook_Start <= CDate('" & Date.Today.Date.AddDays(30) & "') " & _
                                         "ORDER BY  PRE_BOOKING.PreBook_Date ASC "
-                        Dim Crreportdoc As New CRRentedout
-                        Crreportdoc.Database.Tables("CONTRACT").Location = path
-                        Crreportdoc.Database.Tables("MST_CAR").Location = path
+                        Dim Crreportdoc As New CRPreBooking
+                        Crreportdoc.Database.Tables("PRE_BOOKING").Location = path
 
                         ' The window starts the day after today because the formula uses a strict
                         ' ">". If today is 10 March, the heading reads 11 March to 9 April.

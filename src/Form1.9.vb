@@ -149,12 +149,14 @@ Partial Public Class Form1
                     MessageBox.Show(messages(1))
                     lblBooking.Top = intBook_Y
                     lblBooking.Left = intBook_X
+                    lblBooking.Width = intBookWidth
                     booking_flag = True
                     Exit For
                 ElseIf stDate >= st_date And enDate <= en_date And b_stat1 = stat1(1) Then
                     MessageBox.Show(messages(1))
                     lblBooking.Top = intBook_Y
                     lblBooking.Left = intBook_X
+                    lblBooking.Width = intBookWidth
                     booking_flag = True
                     Exit For
                 ElseIf stDate <= en_date And enDate >= en_date And b_stat1 = stat1(1) Then
@@ -162,6 +164,7 @@ Partial Public Class Form1
                     MessageBox.Show(messages(1))
                     lblBooking.Top = intBook_Y
                     lblBooking.Left = intBook_X
+                    lblBooking.Width = intBookWidth
                     booking_flag = True
                     Exit For
                 End If
@@ -241,26 +244,20 @@ Partial Public Class Form1
         Dim sDt As Date
         Dim x As Integer = 1
         Dim pnl As Panel
-        Dim c, b As Control
+        Dim c As Control
 
         ' Covers months 1 to 12 of the current year.
         While x < 13
             sDt = myDate._date(x, 1, year)
             pnl = New Panel
             pnl = requestMonthTab(sDt)
-            For Each c In pnl.Controls
+            ' The sweep runs from the last control down, because disposing a label removes it
+            ' from pnl.Controls.
+            For i As Integer = pnl.Controls.Count - 1 To 0 Step -1
+                c = pnl.Controls(i)
                 If TypeOf (c) Is Label Then
                     If c.Name.EndsWith("B") Then
                         c.Dispose()
-                    End If
-                End If
-            Next
-            ' The sweep runs twice over the same panel. Disposing a label removes it from
-            ' pnl.Controls, and that collection is being enumerated.
-            For Each b In pnl.Controls
-                If TypeOf (b) Is Label Then
-                    If b.Name.EndsWith("B") Then
-                        b.Dispose()
                     End If
                 End If
             Next

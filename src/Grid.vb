@@ -17,7 +17,7 @@ Public Class Grid
     ''' This one Font instance is handed to every caption and car button.
     ''' </summary>
     Dim fnt As Font = New Font("Microsoft Sans Serif", 8, FontStyle.Bold) 'Default Values For The Font
-    Dim selected As Label 'Stores Label As Selected
+    Shared selected As Label 'Stores Label As Selected
     Dim tempclr As Color 'Temporarily Stores A Color Value
     Dim lblTemp As Label 'Temporarily Stores Label
     Public strTypeofCar As String = "TYPE OF CAR" 'Stores Value In Header

@@ -330,6 +330,7 @@ Public Class Partner
             objCon.Query = objCon.Query & " AND prtnr_Name like '" & txtFind.Text.Replace("'", "''") & "%'"
         End If
 
+        UnSelectRows(dgPartner)
         dsFind = New DataSet
         dsFind = objCon.CRM_Find()
         dgPartner.DataSource = dsFind.Tables(0)
@@ -429,6 +430,7 @@ Public Class Partner
                 Next
                 dgPartner.CurrentRowIndex = count
                 currentIndex = count
+                dgPartner_Click(sender, e)
             Else
                 MsgBox(errMessage)
             End If

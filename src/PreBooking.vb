@@ -244,7 +244,7 @@ Public Class PreBooking
         End If
 
         Dim strDlvTime As String
-        strDlvTime = "01-01-1900 00:00:00"
+        strDlvTime = "01-01-1900 " & dtpTime.Text
         If currentOperation = "insert" Then
             If validflag = True Then
 
@@ -704,6 +704,7 @@ Public Class PreBooking
                 "FROM PRE_BOOKING b, Customer c " + _
                 "WHERE b.Cust_Id = c.Cust_Id and  b.Del_Flag = 'N' "
 
+            UnSelectRows(dgPreBooking)
             dsBooking = New DataSet()
             dsBooking = objCon.CRM_Find()
             dgPreBooking.DataSource = dsBooking.Tables(0)

@@ -660,8 +660,8 @@ Public Class Vehicle
 
         Dim contrl As Control
         Dim txt As TextBox
-        For Each contrl In gboxVehDtl.Controls ' a field the car leaves empty must not keep what was typed
-            If TypeOf contrl Is TextBox Then contrl.Text = ""
+        For Each contrl In gboxVehDtl.Controls ' a field the reloaded car leaves empty must not keep what was typed
+            If TypeOf contrl Is TextBox And (currentOperation = "edit" Or currentOperation = "insert") Then contrl.Text = ""
         Next
 
         If currentOperation = "edit" Then

@@ -93,8 +93,9 @@ Public Class connect
         If conFailed = False Then
             Try
                 Me.cmd = New OleDbCommand(Me.strQry, con)
-                Dim scaleData As String = cmd.ExecuteScalar
-                Return cmd.ExecuteScalar
+                Dim scaleData As Object = cmd.ExecuteScalar
+                If IsDBNull(scaleData) Then Return Nothing
+                Return scaleData
             Catch Ex
                 MessageBox.Show(Ex.ToString())
             Finally

@@ -456,8 +456,8 @@ Partial Public Class dialogIssueVehicle
 
                     Try
 
-                        'update the car status that odl Num plate is available and new Numplate is book
-                        If Not strNumPlate = "" And Not (strNumPlate = cboxNumPlate.Text) Then
+                        'update the car status that an edited booking's old Num plate is available and new Numplate is book
+                        If Not currentOperation = "insert" And Not strNumPlate = "" And Not (strNumPlate = cboxNumPlate.Text) Then
 
                             objCon.Query = "Select count(*) from CONTRACT where car_num_plate = '" & strNumPlate & "' and close_flag = 'N' "
                             ds = New DataSet
@@ -552,8 +552,8 @@ Partial Public Class dialogIssueVehicle
 
                                 strDetailExp = strDetailExp & ", " & strNoteCar & ": " & cboxCarType.Text & "(" & cboxNumPlate.Text & "), " & strNoteCustomer & ": " & txtName.Text
                                 strSQL = " Insert into DTL_EXPENSE (Business_ID,Expns_Id,Expns_date,Expns_Type,Expns_Subtype,Expns_Cost, " & _
-                                   " Car_Num_Plate,Notes,Cont_ID,Payment_ID) values ('" & strBusinessID & "','" & strExpnsId & "',CDate('" & Date.Now.Date & "'), '" & CreditCardCommission & "','" & other & "'," & dblExpnsCost & _
-                                   ",'" & cboxNumPlate.Text & "','" & strDetailExp & "','" & strContId & "','" & strPaymentId & "')"
+                                   " Car_Num_Plate,Notes,Cont_ID,Payment_ID,PaymentType) values ('" & strBusinessID & "','" & strExpnsId & "',CDate('" & Date.Now.Date & "'), '" & CreditCardCommission & "','" & other & "'," & dblExpnsCost & _
+                                   ",'" & cboxNumPlate.Text & "','" & strDetailExp & "','" & strContId & "','" & strPaymentId & "','" & strDepType & "')"
                                 objCon = New connect
                                 objCon.nonQuery = strSQL
                                 objCon.CRM_Save()

@@ -213,6 +213,7 @@ Partial Public Class dialogIssueVehicle
         strCustID = ""
         ' With no contract ID, Revert leaves Edit disabled.
         strContId = ""
+        chOldClass = Nothing
         edit(False)
     End Sub
 

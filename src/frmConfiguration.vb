@@ -909,6 +909,7 @@ Partial Public Class frmConfiguration
         objCon.Query = "Select Class as CLASS, start as [START NUMBER] from class"
         Dim dsClass As DataSet
         dsClass = objCon.CRM_Find()
+        UnSelectRows(dgClass)
         dgClass.DataSource = dsClass.Tables(0)
         'Changing the Width of the grid
         dgClass.Width = (2 * dgClass.PreferredColumnWidth + dgClass.RowHeaderWidth) + 4

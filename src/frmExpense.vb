@@ -81,6 +81,7 @@ Public Class frmExpense
 
         objCon = New connect
         objCon.Query = strQry
+        UnSelectRows(dgExpense)
         ds = New DataSet
         ds = objCon.CRM_Find
         dgExpense.DataSource = ds.Tables(0)

@@ -15,6 +15,8 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
         Public ReadOnly Property ParameterValues As New Dictionary(Of String, Object)
         Public Property DataSource As DataSet
         Public Property PrintedCopies As Integer
+        ' The printer's last job.
+        Public Shared Property LastPrinted As ReportDocument
 
         Public Property RecordSelectionFormula As String
             Get
@@ -36,6 +38,7 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
         ' Stands in for the printer, a device: it only counts what was sent to PrintOptions.PrinterName.
         Public Sub PrintToPrinter(ByVal nCopies As Integer, ByVal collated As Boolean, ByVal startPageN As Integer, ByVal endPageN As Integer)
             PrintedCopies += nCopies
+            LastPrinted = Me
         End Sub
     End Class
 

@@ -54,9 +54,10 @@ Public Class AdminJobTests
             f.dgClass.CurrentRowIndex = 0
             Answer(Ok)
             Handle(f, "btnReset_Click")
-            f.dgClass.CurrentRowIndex = 1
+            Press(f.dgClass, 1)
             Answer(Yes)
             Handle(f, "btnReset_Click")
+            Press(f.dgClass, 0)
             Assert.Equal({"A"}, Rows("SELECT Class FROM CLASS").Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
             Assert.Equal({"Data Saved Successfully...", "Data Saved Successfully...", "Data Saved Successfully...",
                           "Only Alphabet is Required for the Class", "Enter Valid Start Number (positive integer Only)",
@@ -83,6 +84,8 @@ Public Class AdminJobTests
                        Handle(v, "btnInsStart_Click") : Handle(v, "btnInsEnd_Click")
                        Handle(v, "btnDtPurchase_Click") : Handle(v, "btnDtLicense_Click")
                        Handle(v, "btnSave_Click")
+                       Handle(v, "btnRevert_Click")
+                       Assert.Equal({"Y2", "1600"}, {v.txtNumber.Text, v.txtPower.Text})
                        Handle(v, "btnNext_Click")
                        Assert.Equal("Y2", v.txtNumber.Text)
                        Assert.Equal(#3/1/2026#, CDate(v.txtInsStart.Text))
@@ -133,6 +136,7 @@ Public Class AdminJobTests
                 p.txtName.Text = name : p.txtContact.Text = "555" : p.txtCommission.Text = "5"
                 Answer(Ok)
                 Handle(p, "btnSave_Click")
+                Assert.Equal(name, p.txtName.Text)
             Next
             Assert.Equal({"PRT001", "PRT002"}, Rows("SELECT prtnr_ID FROM MST_PARTNER ORDER BY prtnr_ID").Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
             Handle(p, "btnPrev_Click")
@@ -149,13 +153,14 @@ Public Class AdminJobTests
             Assert.Equal(1, p.dgPartner.BindingContext(p.dgPartner.DataSource).Count)
             p.txtFind.Text = "*"
             Handle(p, "btnFind_Click")
-            p.dgPartner.CurrentRowIndex = 0
+            Press(p.dgPartner, 1)
             Handle(p, "dgPartner_Click")
-            Assert.Equal("Ann", p.txtName.Text)
+            Assert.Equal("Ben", p.txtName.Text)
             Answer(Yes, Ok)
             Handle(p, "btnDelete_Click")
-            Assert.Equal("Y", Scalar("SELECT Del_Flag FROM MST_PARTNER WHERE prtnr_ID = 'PRT001'"))
-            Assert.Equal("Ben", p.txtName.Text)
+            Press(p.dgPartner, 0)
+            Assert.Equal("Y", Scalar("SELECT Del_Flag FROM MST_PARTNER WHERE prtnr_ID = 'PRT002'"))
+            Assert.Equal("Ann", p.txtName.Text)
         End Using
     End Sub
 

@@ -41,6 +41,18 @@ Public Class BookingJobTests
         Handle(dlg, "btnPayment_Click")
     End Sub
 
+    ' A new customer's name, and Customer Details saved with phone, address, passport and licence.
+    Private Shared Sub NewCustomer(ByVal dlg As dialogIssueVehicle, ByVal name As String)
+        dlg.txtName.Text = name
+        Drive(Of CustomerDetails)(
+            Sub(c)
+                c.txtPhone.Text = "555" : c.txtAddrs.Text = "Road 1" : c.txtPPortNo.Text = "P1" : c.txtDrvLicense.Text = "L1"
+                Answer(Ok)
+                Handle(c, "btnSave_Click")
+            End Sub)
+        Handle(dlg, "BtnCustDetails_Click")
+    End Sub
+
     ' A booking on X1 from Day1 to Day1 + 2, paid 100 by VISA with its commission expense.
     Private Shared Sub Booked(ByVal ParamArray rows() As String)
         Master(New String() {
@@ -93,10 +105,12 @@ Public Class BookingJobTests
     End Sub
 
     ' Edit > Booking...: Insert, class, car, dates, a new customer's details, partner, price and a
-    ' cash deposit; Save books the car and the planner shows the booking.
+    ' cash deposit; Save books the car and the planner shows the booking. Then Insert and Save of
+    ' a class B booking on the second car, under the number shown.
     <Fact>
     Public Sub NewBookingFromTheMenuWithANewCustomerAndCashDeposit()
-        Master()
+        Master("INSERT INTO CLASS (Class, start) VALUES ('B', 2000)",
+               "INSERT INTO MST_CAR (Business_ID, Car_Num_Plate, Car_Type, Del_Flag) VALUES ('CRM001', 'X2', 'Van', 'N')")
         Shown.Clear()
         Using main As New Form1
             main.Show()
@@ -111,14 +125,7 @@ Public Class BookingJobTests
                     Handle(dlg, "btnDtStart_Click")
                     Answer(Pick(Day1.AddDays(2)))
                     Handle(dlg, "btnDtReturn_Click")
-                    dlg.txtName.Text = "Bo"
-                    Drive(Of CustomerDetails)(
-                        Sub(c)
-                            c.txtPhone.Text = "555" : c.txtAddrs.Text = "Road 1" : c.txtPPortNo.Text = "P1" : c.txtDrvLicense.Text = "L1"
-                            Answer(Ok)
-                            Handle(c, "btnSave_Click")
-                        End Sub)
-                    Handle(dlg, "BtnCustDetails_Click")
+                    NewCustomer(dlg, "Bo")
                     dlg.cboxPartner.SelectedIndex = 0
                     dlg.txtAgPrice.Text = "200"
                     Handle(dlg, "txtAgPrice_LostFocus")
@@ -128,12 +135,26 @@ Public Class BookingJobTests
                     Assert.Equal("130", dlg.txtDue.Text)
                     Answer(Ok)
                     Handle(dlg, "btnSave_Click")
+
+                    Handle(dlg, "btnInsert_Click")
+                    dlg.cboxClass.SelectedIndex = 1
+                    dlg.cboxCarType.SelectedIndex = 0
+                    dlg.cboxNumPlate.Text = "X2"
+                    dlg.txtStart.Text = D(Day1)
+                    dlg.txtReturn.Text = D(Day1.AddDays(1))
+                    NewCustomer(dlg, "Cy")
+                    dlg.txtAgPrice.Text = "100"
+                    Handle(dlg, "txtAgPrice_LostFocus")
+                    dlg.txtDlvPlace.Text = "Port"
+                    Answer(Ok)
+                    Handle(dlg, "btnSave_Click")
+                    Assert.Equal("B" & dlg.lblBNo.Text, Scalar("SELECT Cont_ID FROM CONTRACT WHERE Car_Num_Plate = 'X2'"))
                 End Sub)
             Handle(main, "miIssueVehicle_Click")
-            Assert.Equal({"Data Saved Successfully...", "Data Saved Successfully..."}, Shown)
+            Assert.Equal({"Data Saved Successfully...", "Data Saved Successfully...", "Data Saved Successfully...", "Data Saved Successfully..."}, Shown)
+            Assert.Equal({"Y", "Y"}, Rows("SELECT Book_Flag FROM MST_CAR ORDER BY Car_Num_Plate").Cast(Of DataRow)().Select(Function(r) r(0)))
             Dim row = Rows("SELECT Cust_ID, Car_Num_Plate, Cont_Start, Cont_End, Total_Charge, Deposite, Deposite_Type, Net_Due_Charge, prtnr_ID, prtnr_Commisn FROM CONTRACT WHERE Cont_ID = 'A1001'")(0)
             Assert.Equal({"CID0001", "X1", Day1, Day1.AddDays(2), 230.0, 100.0, "CASH", 130.0, "PRT001", 20.0}, row.ItemArray)
-            Assert.Equal("Y", Scalar("SELECT Book_Flag FROM MST_CAR"))
             Assert.Equal({"A1001", 100.0, "CASH"}, Rows("SELECT Pay_Id, Payment, Dep_Type FROM PAYMENT_DETAILS")(0).ItemArray)
             Assert.Equal(0L, Scalar("SELECT count(*) FROM DTL_EXPENSE"))
             Assert.Equal("Bo", main.Controls.Find("0-A1001-B", True).Single().Text)
@@ -170,13 +191,18 @@ Public Class BookingJobTests
                     Pay(dlg, "VISA", "115")
                     Answer(Ok)
                     Handle(dlg, "btnSave_Click")
+                    Handle(dlg, "btnEdit_Click")
+                    dlg.txtName.Text = "Alf"
+                    Answer(Ok)
+                    Handle(dlg, "btnSave_Click")
                 End Sub)
             main.popNewRes.PerformClick()
-            Assert.Equal({"Data Saved Successfully..."}, Shown)
+            Assert.Equal({"Data Saved Successfully...", "Data Saved Successfully..."}, Shown)
+            Assert.Equal("Expense: VISA Commission, Car: Van(X1), Customer: Alf", Scalar("SELECT Notes FROM DTL_EXPENSE"))
             Assert.Equal({"CID0001", 115.0, "VISA", 0.0}, Rows("SELECT Cust_ID, Deposite, Deposite_Type, Net_Due_Charge FROM CONTRACT WHERE Cont_ID = 'A1002'")(0).ItemArray)
             Assert.Equal({"PAY00001", 115.0, "VISA"}, Rows("SELECT Payment_ID, Payment, Dep_Type FROM PAYMENT_DETAILS")(0).ItemArray)
             Assert.Equal({"Credit Card Commission", 3.45, "A1002", "PAY00001"}, Rows("SELECT Expns_Type, Expns_Cost, Cont_ID, Payment_ID FROM DTL_EXPENSE")(0).ItemArray)
-            Assert.Equal("Al", main.Controls.Find("1-A1002-B", True).Single().Text)
+            Assert.Equal("Alf", main.Controls.Find("1-A1002-B", True).Single().Text)
         End Using
     End Sub
 
@@ -367,19 +393,24 @@ Public Class BookingJobTests
             Assert.Equal({"X2", Day1.AddDays(1)}, Rows("SELECT Car_Num_Plate, Expns_Date FROM DTL_EXPENSE")(0).ItemArray)
             Drag(main, 78, 0, True)
             Assert.Equal(Day1.AddDays(6), Scalar("SELECT Cont_End FROM CONTRACT WHERE Cont_ID = 'A1001'"))
+            Dim width As Integer = main.Controls.Find("0-A1001-B", True).Single().Width
             Answer(Ok)
             Drag(main, 52, 0, True)
             Assert.Equal({"Overlapping Reservation is not Allowed..."}, Shown)
+            Assert.Equal(width, main.Controls.Find("0-A1001-B", True).Single().Width)
             Assert.Equal(Day1.AddDays(6), Scalar("SELECT Cont_End FROM CONTRACT WHERE Cont_ID = 'A1001'"))
         End Using
     End Sub
 
-    ' Cut and Paste onto an empty cell by the menu, the toolbar and the popup; then Delete.
+    ' Cut and Paste onto an empty cell by the menu, the toolbar and the popup; then Delete. The
+    ' month holds three more bookings, and only the current bookings keep a label.
     <Fact>
     Public Sub PlannerCutPasteAndDelete()
-        Booked("INSERT INTO MST_CAR (Business_ID, Car_Num_Plate, Car_Type, Del_Flag) VALUES ('CRM001', 'X2', 'Van', 'N')")
+        Dim other = Function(id As String, plate As String, day As Integer) "INSERT INTO CONTRACT (Business_ID, Cont_ID, Cust_ID, Car_Num_Plate, Cont_Start, Cont_End, Del_Flag) VALUES ('CRM001', '" & id & "', 'CID0001', '" & plate & "', CDate('" & D(Day1.AddDays(day)) & "'), CDate('" & D(Day1.AddDays(day + 1)) & "'), 'N')"
+        Booked("INSERT INTO MST_CAR (Business_ID, Car_Num_Plate, Car_Type, Del_Flag) VALUES ('CRM001', 'X2', 'Van', 'N')",
+               other("A1002", "X1", 23), other("A1003", "X2", 23), other("A1004", "X1", 12))
         Dim cell = Function(row As Integer, day As Integer) row & "-" & day & "-" & Day1.Month & "-" & Day1.Year
-        Dim place = Function() Rows("SELECT Car_Num_Plate, Cont_Start, Cont_End FROM CONTRACT")(0).ItemArray
+        Dim place = Function() Rows("SELECT Car_Num_Plate, Cont_Start, Cont_End FROM CONTRACT WHERE Cont_ID = 'A1001'")(0).ItemArray
         Using main As New Form1
             main.Show()
             Click(main)
@@ -402,9 +433,10 @@ Public Class BookingJobTests
             Click(main)
             RightClick(main, "0-A1001-B")
             main.popDeleteRes.PerformClick()
-            Assert.Empty(main.Controls.Find("0-A1001-B", True))
+            Dim labels As IEnumerable(Of Control) = main.monthTab.TabPages.Cast(Of Control)().SelectMany(Function(p) p.Controls.Cast(Of Control)()).SelectMany(Function(p) p.Controls.Cast(Of Control)())
+            Assert.Equal({"A1002", "A1003", "A1004"}, labels.Where(Function(c) TypeOf c Is Label AndAlso c.Name.EndsWith("-B")).Select(Function(c) c.Name.Split("-"c)(1)).OrderBy(Function(n) n))
         End Using
-        Assert.Equal(0L, Scalar("SELECT (SELECT count(*) FROM CONTRACT) + (SELECT count(*) FROM PAYMENT_DETAILS) + (SELECT count(*) FROM DTL_EXPENSE)"))
+        Assert.Equal(0L, Scalar("SELECT (SELECT count(*) FROM CONTRACT WHERE Cont_ID = 'A1001') + (SELECT count(*) FROM PAYMENT_DETAILS) + (SELECT count(*) FROM DTL_EXPENSE)"))
     End Sub
 
     ' Next Year, Previous Year and Current Month by menu and toolbar, the month tabs, and the
@@ -426,6 +458,11 @@ Public Class BookingJobTests
             Assert.Equal("01", shown(main))
             main.miPrevYear.PerformClick()
             Assert.Equal("10", shown(main))
+            Click(main)
+            main.miCutReservation.PerformClick()
+            Raise(main.Controls.Find("1-10-" & Day1.Month & "-" & Day1.Year, True).Single(), "Click", EventArgs.Empty)
+            main.miPasteReservation.PerformClick()
+            Assert.Equal(Day1.AddDays(8), Scalar("SELECT Cont_Start FROM CONTRACT WHERE Cont_ID = 'A1001'"))
             main.monthTab.SelectedIndex = (Day1.Month + 5) Mod 12
             Assert.Equal(MonthName((Day1.Month + 5) Mod 12 + 1) & "-" & Day1.Year, main.StatusBar1.Panels(0).Text)
             main.miCurrentMonth.PerformClick()

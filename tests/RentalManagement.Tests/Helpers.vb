@@ -40,12 +40,22 @@ Module Helpers
         Return target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(target)
     End Function
 
+    ' A mouse press on a grid row's header (the grey left column), which selects the row.
+    Public Sub Press(ByVal grid As DataGrid, ByVal row As Integer)
+        Dim cell As Drawing.Rectangle = grid.GetCellBounds(row, 0)
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, cell.Left - grid.RowHeaderWidth \ 2, cell.Top + 5, 0)
+        For Each name As String In {"OnMouseDown", "OnMouseUp"}
+            GetType(DataGrid).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, New Object() {e})
+        Next
+    End Sub
+
     ' Texts of the message boxes answered so far.
     Public ReadOnly Shown As New List(Of String)
 
     ' Each modal window that opens next (a MessageBox or a dialog) gets the next action, from a
-    ' timer on this thread; a message box's text is kept in Shown.
-    Public Sub Answer(ByVal ParamArray actions() As Action(Of Form))
+    ' timer on this thread; a message box's text is kept in Shown. Stopping the returned timer
+    ' drops the actions no window took.
+    Public Function Answer(ByVal ParamArray actions() As Action(Of Form)) As Timer
         Dim queue As New Queue(Of Action(Of Form))(actions)
         Dim answered As Form = Nothing
         Dim timer As New Timer With {.Interval = 40}
@@ -61,7 +71,8 @@ Module Helpers
                 action(modal)
             End Sub
         timer.Start()
-    End Sub
+        Return timer
+    End Function
 
     Public ReadOnly Yes As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.Yes
     Public ReadOnly No As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.No

@@ -23,15 +23,18 @@ Public Class RecordJobTests
             form.cboxCarType.SelectedIndex = 0
             form.txtCustomer.Text = "Ann"
             form.txtPhone.Text = "555"
+            form.dtpTime.Value = Date.Today.AddHours(14.5)
             Answer(Ok)
             Handle(form, "btnSave_Click")
             Dim saved As DataRow = Rows(joined)(0)
             Assert.Equal("PBN0001", saved(0))
             Assert.Equal("CID0001", saved(2))
 
+            form.dtpTime.Value = Date.Today
             form.dgPreBooking.CurrentRowIndex = 0
             Handle(form, "dgPreBooking_Click")
             Assert.Equal("Ann", form.txtCustomer.Text)
+            Assert.Equal(TimeSpan.FromHours(14.5), form.dtpTime.Value.TimeOfDay)
             Assert.Equal("4", form.txtDays.Text)
             Handle(form, "btnEdit_Click")
             form.txtCustomer.Text = "Bo"
@@ -70,6 +73,29 @@ Public Class RecordJobTests
         Assert.Equal({"Booking is not Possible at this Date! Select Again.", "End Date Must be Greater than or Equal to Start Date...",
                       "Select end date", "Enter Customer Name"}, Shown)
         Assert.Equal(0L, Scalar("SELECT count(*) FROM PRE_BOOKING"))
+    End Sub
+
+    ' A row chosen by its header and deleted, then a press on the row left: the grid takes it.
+    <Fact>
+    Public Sub PreBookingAndExpenseGridsAfterAHeaderChosenDelete()
+        FreshDatabase("INSERT INTO MST_CAR (Business_ID, Car_Num_Plate, Car_Type, Del_Flag) VALUES ('CRM001', 'X1', 'Van', 'N')",
+                      "INSERT INTO CUSTOMER (Business_ID, Cust_ID, Cust_Name, Del_Flag) VALUES ('CRM001', 'CID0001', 'A', 'N'), ('CRM001', 'CID0002', 'B', 'N')",
+                      "INSERT INTO PRE_BOOKING (Business_ID, PreBook_ID, Cust_ID, Car_type, PreBook_Date, PreBook_Start, PreBook_End, Delivery_Time, Del_Flag) VALUES " &
+                      "('CRM001', 'PBN0001', 'CID0001', 'Van', '2026-12-01 00:00:00', '2027-01-01 00:00:00', '2027-01-02 00:00:00', '1900-01-01 10:00:00', 'N'), " &
+                      "('CRM001', 'PBN0002', 'CID0002', 'Van', '2026-12-01 00:00:00', '2027-01-01 00:00:00', '2027-01-02 00:00:00', '1900-01-01 10:00:00', 'N')",
+                      "INSERT INTO DTL_EXPENSE (Business_ID, Expns_Id, Expns_Date, Expns_Type, Car_Num_Plate, Expns_Cost, Del_Flag) VALUES " &
+                      "('CRM001', 'EXP0000001', '2026-01-01 00:00:00', 'Insurance', 'X1', 5, 'N'), ('CRM001', 'EXP0000002', '2026-01-01 00:00:00', 'Insurance', 'X1', 6, 'N')")
+        Using pre As New PreBooking, expense As New frmExpense
+            For Each pair In {Tuple.Create(Of Form, DataGrid, String)(pre, pre.dgPreBooking, "dgPreBooking_Click"), Tuple.Create(Of Form, DataGrid, String)(expense, expense.dgExpense, "dgExpense_Click")}
+                pair.Item1.Show()
+                Press(pair.Item2, 1)
+                Handle(pair.Item1, pair.Item3)
+                Answer(Yes)
+                Handle(pair.Item1, "btnDelete_Click")
+                Assert.Equal(1, CType(pair.Item2.DataSource, DataTable).Rows.Count)
+                Press(pair.Item2, 0)
+            Next
+        End Using
     End Sub
 
     <Fact>
@@ -125,17 +151,20 @@ Public Class RecordJobTests
         Dim day As Date = Date.Today.AddDays(-3)
         Using form As New frmMiscTrans
             form.Show()
-            ' On the empty table max() is DBNull: connect shows the cast error, and the ID is 1.
+            ' The Ok is for a message box the save must not show (max() of the empty table is DBNull).
+            Shown.Clear()
             Dim add As Action(Of Date, String) =
                 Sub(d, text)
                     Handle(form, "btnInsert_Click")
-                    Answer(If(form.lvTrans.Items.Count = 0, {Pick(d), Ok}, {Pick(d)}))
+                    Dim unshown As Timer = Answer(Pick(d), Ok)
                     Handle(form, "btnDate_Click")
                     form.txtAmount.Text = "12.5"
                     form.txtDesc.Text = text
                     Handle(form, "btnSave_Click")
+                    unshown.Stop()
                 End Sub
             add(day, "Fuel")
+            Assert.Empty(Shown)
             add(day.AddDays(1), "Wash")
             Assert.Equal({"2", "1"}, form.lvTrans.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
             Assert.Equal(day, Scalar("SELECT Dt_trans FROM TRANSACTIONS WHERE Trans_ID = 1"))

@@ -133,6 +133,7 @@ Public Class ReportJobTests
                 Assert.NotNull(shown)
                 Assert.Equal(If(tab = 4, 0, 1), CType(Field(main, "ds"), DataSet).Tables(0).Rows.Count)
             Next
+            Assert.IsType(Of CRPreBooking)(CrystalDecisions.CrystalReports.Engine.ReportDocument.LastPrinted)
         End Using
     End Sub
 

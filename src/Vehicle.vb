@@ -624,21 +624,16 @@ Public Class Vehicle
 
     End Sub
 
+    ' Empties the text boxes of the vehicle details.
+    Sub clearFields()
+        For Each contrl As Control In gboxVehDtl.Controls
+            If TypeOf contrl Is TextBox Then contrl.Text = ""
+        Next
+    End Sub
+
     Private Sub btnInsert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInsert.Click
 
-        Dim contrl As Control
-        Dim txt As TextBox
-
-        For Each contrl In gboxVehDtl.Controls
-
-            txt = New TextBox
-
-            If contrl.GetType.Equals(txt.GetType) Then
-                txt = CType(contrl, TextBox)
-                txt.Text = ""
-            End If
-
-        Next
+        clearFields()
 
         txtBrand.Focus()
 
@@ -660,9 +655,8 @@ Public Class Vehicle
 
         Dim contrl As Control
         Dim txt As TextBox
-        For Each contrl In gboxVehDtl.Controls ' a field the reloaded car leaves empty must not keep what was typed
-            If TypeOf contrl Is TextBox And (currentOperation = "edit" Or currentOperation = "insert") Then contrl.Text = ""
-        Next
+        ' a field the reloaded car leaves empty must not keep what was typed
+        If currentOperation = "edit" Or currentOperation = "insert" Then clearFields()
 
         If currentOperation = "edit" Then
 
@@ -831,9 +825,7 @@ Public Class Vehicle
                     Else
                         currentIndex = selectedIndex
                         btnEdit.Enabled = True
-                        For Each contr As Control In gboxVehDtl.Controls ' a field the chosen car leaves empty must not keep the last car's value
-                            If TypeOf contr Is TextBox Then contr.Text = ""
-                        Next
+                        clearFields() ' a field the chosen car leaves empty must not keep the last car's value
 
                         If Not IsDBNull(dsFind.Tables(0).Rows(selectedIndex).Item("Car Number Plate")) Then
                             txtNumber.Text = dsFind.Tables(0).Rows(selectedIndex).Item("Car Number Plate")

@@ -64,11 +64,6 @@ Public Class BookingJobTests
             "INSERT INTO DTL_EXPENSE (Business_ID, Expns_Id, Expns_Date, Expns_Type, Expns_Subtype, Expns_Cost, Car_Num_Plate, Cont_ID, Payment_ID, PaymentType) VALUES ('CRM001', 'EXP0000001', CDate('" & D(Day1) & "'), 'Credit Card Commission', 'Others', 3, 'X1', 'A1001', 'PAY00001', 'VISA')"}.Concat(rows).ToArray())
     End Sub
 
-    ' A control's own event (Click, MouseHover...), as the mouse raises it.
-    Private Shared Sub Raise(ByVal target As Control, ByVal name As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod("On" & name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(target, New Object() {e})
-    End Sub
-
     Private Shared Sub Mouse(ByVal target As Control, ByVal name As String, Optional ByVal x As Integer = 5)
         Raise(target, name, New MouseEventArgs(MouseButtons.Left, 1, x, 5, 0))
     End Sub

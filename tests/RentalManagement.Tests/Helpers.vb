@@ -40,13 +40,17 @@ Module Helpers
         Return target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(target)
     End Function
 
+    ' A control's own event (Click, MouseHover...), as the mouse raises it.
+    Public Sub Raise(ByVal target As Control, ByVal name As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod("On" & name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, New Object() {e})
+    End Sub
+
     ' A mouse press on a grid row's header (the grey left column), which selects the row.
     Public Sub Press(ByVal grid As DataGrid, ByVal row As Integer)
         Dim cell As Drawing.Rectangle = grid.GetCellBounds(row, 0)
         Dim e As New MouseEventArgs(MouseButtons.Left, 1, cell.Left - grid.RowHeaderWidth \ 2, cell.Top + 5, 0)
-        For Each name As String In {"OnMouseDown", "OnMouseUp"}
-            GetType(DataGrid).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, New Object() {e})
-        Next
+        Raise(grid, "MouseDown", e)
+        Raise(grid, "MouseUp", e)
     End Sub
 
     ' Texts of the message boxes answered so far.

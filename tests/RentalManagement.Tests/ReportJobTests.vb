@@ -150,14 +150,12 @@ Public Class ReportJobTests
     <Fact>
     Public Sub AgreementFromThePlannerTheBookingDialogAndTheBookingsList()
         ContractToday()
-        Dim raise As Action(Of Control, String, EventArgs) =
-            Sub(c, name, e) GetType(Control).GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, New Object() {e})
         Using main As New Form1
             main.Show()
             Dim booking As Control = main.Controls.Find("0-A1001-B", True).Single()
-            AssertAgreement(Viewed(Sub() raise(booking, "OnDoubleClick", EventArgs.Empty)))
+            AssertAgreement(Viewed(Sub() Raise(booking, "DoubleClick", EventArgs.Empty)))
             ' Select the booking, then toolbar Edit opens the booking dialog; its Report button.
-            raise(booking, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+            Raise(booking, "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
             Dim fromDialog As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
             Answer(Sub(d)
                        fromDialog = Viewed(Sub() Handle(d, "btnReport_Click"))
@@ -170,7 +168,7 @@ Public Class ReportJobTests
             list.Show()
             Dim grid As DataGrid = Field(list, "dglist")
             grid.CurrentRowIndex = 0
-            AssertAgreement(Viewed(Sub() raise(grid, "OnDoubleClick", EventArgs.Empty)))
+            AssertAgreement(Viewed(Sub() Raise(grid, "DoubleClick", EventArgs.Empty)))
         End Using
     End Sub
 End Class

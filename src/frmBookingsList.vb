@@ -122,6 +122,7 @@ Partial Public Class frmBookingsList
         objCon.Query = objCon.Query & strCond
         ds = objCon.CRM_Find
 
+        UnSelectRows(dglist)
         dglist.DataSource = ds.Tables(0)
     End Function
 

@@ -219,6 +219,10 @@ Public Class RecordJobTests
                           search(list.rbtnCarNumber, "X1"), search(list.rbtnCustName, "cy"), search(list.rbtnPartner, "ann")})
 
             Handle(list, "btnShowAll_Click")
+            Press(grid, 1)
+            Assert.Equal("A1001", search(list.rbtnCont, "1001"))
+            Press(grid, 0)
+            Handle(list, "btnShowAll_Click")
             grid.CurrentRowIndex = CType(grid.DataSource, DataTable).Rows.IndexOf(CType(grid.DataSource, DataTable).Select("Cont_ID = 'B1002'")(0))
             Handle(list, "dglist_DoubleClick")
             Using viewer As frmReportViewer = Application.OpenForms.OfType(Of frmReportViewer).Single()

@@ -58,6 +58,7 @@ Partial Public Class FindCustomer
             End If
             dsFind = New DataSet
             dsFind = objCon.CRM_Find()
+            UnSelectRows(dgCustomer)
             dgCustomer.DataSource = dsFind.Tables(0)
         Catch ex As Exception
             ' Any failure while querying closes the dialog without a message.

@@ -446,6 +446,7 @@ Partial Public Class Form1
 
                 ds = New DataSet
                 ds = objCon.CRM_Find
+                UnSelectRows(dgTodayIssue)
                 dgTodayIssue.DataSource = ds.Tables(0)
             Case 2
                 txtTodayReturnDt.Text = DateTime.Now.Date
@@ -454,6 +455,7 @@ Partial Public Class Form1
                                 " and cont.Del_Flag = 'N' Order By Car_Type " & strSort
                 ds = New DataSet
                 ds = objCon.CRM_Find
+                UnSelectRows(dgTodayReturn)
                 dgTodayReturn.DataSource = ds.Tables(0)
             Case 3
                 Dim tmem As Integer
@@ -475,6 +477,7 @@ Partial Public Class Form1
                 'display the result in the current data grid.
                 ds = New DataSet
                 ds = objCon.CRM_Find
+                UnSelectRows(dgRentOut)
                 dgRentOut.DataSource = ds.Tables(0)
             Case 4
                 objCon = New connect
@@ -488,6 +491,7 @@ Partial Public Class Form1
                                " AND PRE_BOOKING.Del_Flag = 'N' ORDER BY PRE_BOOKING.PreBook_Start " & strSort
                 ds = New DataSet
                 ds = objCon.CRM_Find
+                UnSelectRows(dgExitPreBook)
                 dgExitPreBook.DataSource = ds.Tables(0)
                 ' The pre-booking columns are widened to 100 pixels to fit the longer headers.
                 dgExitPreBook.PreferredColumnWidth = 100

@@ -44,6 +44,7 @@ Partial Public Class Form1
                  & " and cont.Del_Flag = 'N' Order By Car_Type " & strSort
                 ds = New DataSet
                 ds = objCon.CRM_Find
+                UnSelectRows(dgTodayIssue)
                 dgTodayIssue.DataSource = ds.Tables(0)
 
             Case 2
@@ -56,6 +57,7 @@ Partial Public Class Form1
                  & " and cont.Del_Flag = 'N' Order By Car_Type " & strSort
                 ds = New DataSet
                 ds = objCon.CRM_Find
+                UnSelectRows(dgTodayReturn)
                 dgTodayReturn.DataSource = ds.Tables(0)
 
             Case 3
@@ -83,6 +85,7 @@ Partial Public Class Form1
 
                 ds = New DataSet
                 ds = objCon.CRM_Find
+                UnSelectRows(dgRentOut)
                 dgRentOut.DataSource = ds.Tables(0)
 
             Case 4
@@ -108,6 +111,7 @@ Partial Public Class Form1
                 ds = New DataSet
                 ds = objCon.CRM_Find
 
+                UnSelectRows(dgExitPreBook)
                 dgExitPreBook.DataSource = ds.Tables(0)
                 dgExitPreBook.PreferredColumnWidth = 100
         End Select
@@ -132,6 +136,7 @@ Partial Public Class Form1
          & " and cont.Del_Flag = 'N' Order By Car_Type " & strSort
         ds = New DataSet
         ds = objCon.CRM_Find
+        UnSelectRows(dgTodayIssue)
         dgTodayIssue.DataSource = ds.Tables(0)
     End Sub
 
@@ -161,6 +166,7 @@ Partial Public Class Form1
             & " and cont.Del_Flag = 'N' Order By Car_Type " & strSort
         ds = New DataSet
         ds = objCon.CRM_Find
+        UnSelectRows(dgTodayReturn)
         dgTodayReturn.DataSource = ds.Tables(0)
     End Sub
 
@@ -207,6 +213,7 @@ Partial Public Class Form1
             & " and cont.Del_Flag = 'N' Order By Car_Type " & strSort
             ds = New DataSet
             ds = objCon.CRM_Find
+            UnSelectRows(dgRentOut)
             dgRentOut.DataSource = ds.Tables(0)
             ' Unchecking fires cbShowAll_CheckedChanged only if the box was checked, and that
             ' handler runs the same range query again.
@@ -230,6 +237,7 @@ Partial Public Class Form1
         & " and cont.Del_Flag = 'N' Order By Car_Type " & strSort
         ds = New DataSet
         ds = objCon.CRM_Find
+        UnSelectRows(dgRentOut)
         dgRentOut.DataSource = ds.Tables(0)
         cbShowAll.Checked = False
 
@@ -260,6 +268,7 @@ Partial Public Class Form1
 
         ds = New DataSet
         ds = objCon.CRM_Find
+        UnSelectRows(dgRentOut)
         dgRentOut.DataSource = ds.Tables(0)
     End Sub
 #End Region

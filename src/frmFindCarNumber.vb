@@ -49,6 +49,7 @@ Public Class frmFindCarNumber
             End If
             ds = New DataSet
             ds = objCon.CRM_Find()
+            UnSelectRows(dgCar)
             dgCar.DataSource = ds.Tables(0)
         Catch
             ' Any failure closes the dialog without a message.

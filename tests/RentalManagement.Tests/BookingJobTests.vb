@@ -160,6 +160,7 @@ Public Class BookingJobTests
     <Fact>
     Public Sub NewBookingFromAnEmptyPlannerCellWithAFoundCustomerAndVisaDeposit()
         Master("INSERT INTO CUSTOMER (Business_ID, Cust_ID, Cust_Name, Cust_Phone, Cust_Adrs, Cust_PassportNo, Cust_DrLicenseNo, Del_Flag) VALUES ('CRM001', 'CID0001', 'Al', '1', 'R', 'P', 'L', 'N')",
+               "INSERT INTO CUSTOMER (Business_ID, Cust_ID, Cust_Name, Del_Flag) VALUES ('CRM001', 'CID0002', 'Bo', 'N')",
                "INSERT INTO CONTRACT (Business_ID, Cont_ID, Cust_ID, Car_Num_Plate, Cont_Start, Cont_End, Del_Flag) VALUES ('CRM001', 'A1001', 'CID0001', 'X1', CDate('" & D(Day1.AddDays(5)) & "'), CDate('" & D(Day1.AddDays(6)) & "'), 'N')")
         Shown.Clear()
         Using main As New Form1
@@ -174,8 +175,10 @@ Public Class BookingJobTests
                     Handle(dlg, "btnDtReturn_Click")
                     Answer(Sub(f)
                                Dim find As FindCustomer = CType(f, FindCustomer)
+                               Press(find.dgCustomer, 1)
                                find.txtSearch.Text = "Al"
                                Handle(find, "btnFind_Click")
+                               Press(find.dgCustomer, 0)
                                f.DialogResult = DialogResult.Yes
                            End Sub)
                     Handle(dlg, "btnCustomer_Click")
@@ -507,6 +510,10 @@ Public Class BookingJobTests
             Assert.Equal(span(-40, 0), ids(main.dgRentOut))
             main.cbShowAll.Checked = True
             Assert.Equal(3, CType(main.dgRentOut.DataSource, DataTable).Rows.Count)
+            Press(main.dgRentOut, 2)
+            main.cbShowAll.Checked = False
+            Assert.Equal(span(-40, 0), ids(main.dgRentOut))
+            Press(main.dgRentOut, 0)
             main.reportsTab.SelectedIndex = 4
             Assert.Equal({"PBN0001", "Pre", "90"}, CType(main.dgExitPreBook.DataSource, DataTable).Rows(0).ItemArray.Where(Function(v, i) i = 0 OrElse i = 1 OrElse i = 4).Select(Function(v) CStr(v)))
         End Using

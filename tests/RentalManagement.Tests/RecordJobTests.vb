@@ -100,14 +100,21 @@ Public Class RecordJobTests
 
     <Fact>
     Public Sub ExpenseInsertPickEditSearchDelete()
-        FreshDatabase("INSERT INTO MST_CAR (Business_ID, Car_Num_Plate, Car_Type, Del_Flag) VALUES ('CRM001', 'X1', 'Van', 'N')")
+        FreshDatabase("INSERT INTO MST_CAR (Business_ID, Car_Num_Plate, Car_Type, Del_Flag) VALUES ('CRM001', 'X1', 'Van', 'N')",
+                      "INSERT INTO MST_CAR (Business_ID, Car_Num_Plate, Car_Type, Del_Flag) VALUES ('CRM001', 'Y2', 'Bus', 'N')")
         Dim day As Date = Date.Today.AddDays(-3)
         Using form As New frmExpense
             form.Show()
             Handle(form, "btnInsert_Click")
             Answer(Pick(day))
             Handle(form, "btnDate_Click")
-            Answer(Sub(f) CType(f, frmFindCarNumber).btnSelect.PerformClick())
+            Answer(Sub(f)
+                       Dim picker As frmFindCarNumber = CType(f, frmFindCarNumber)
+                       Press(picker.dgCar, 1)
+                       picker.txtSearch.Text = "X1"
+                       Press(picker.dgCar, 0)
+                       picker.btnSelect.PerformClick()
+                   End Sub)
             Handle(form, "btnCarNumber_Click")
             form.rbtnIns.Checked = True
             form.rbtnLabour.Checked = True

@@ -11,5 +11,6 @@ Public Class CalendarClass
         mybox.ShowDialog()
         ' ShowDialog blocks until the calendar closes, so the label holds the final pick.
         mydate = mybox.Label1.Text
+        mybox.Dispose()
     End Function
 End Class

@@ -94,9 +94,9 @@ Partial Public Class Form1
                         miExit.Text = rdData.Value.ToString
                     Case "EDITMENU"
                         EditMenu.Text = rdData.Value.ToString
-                    ' The resource key must use exactly this spelling for the menu text to be
+                    ' The resource key must use one of these spellings for the menu text to be
                     ' replaced.
-                    Case "MINEWRESEVVATION"
+                    Case "MINEWRESERVATION", "MINEWRESEVVATION"
                         miNewReservation.Text = rdData.Value.ToString
 
                     Case "MIISSUEVEHICLE"

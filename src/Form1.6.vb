@@ -13,7 +13,7 @@ Partial Public Class Form1
             Dim dt As DateTime = myDate._date(n, 1, year)
             Dim p As Panel = requestMonthTab(dt)
             Dim ctl As Control
-            For Each ctl In p.Controls
+            For Each ctl In t.TabPages.Item(n - 1).Controls
                 If TypeOf ctl Is VScrollBar Then
                     ctl.Dispose()
                 End If
@@ -21,7 +21,7 @@ Partial Public Class Form1
                     ctl.Dispose()
                 End If
             Next
-            For Each ctl In p.Controls
+            For Each ctl In t.TabPages.Item(n - 1).Controls
                 If TypeOf ctl Is VScrollBar Then
                     ctl.Dispose()
                 End If
@@ -155,9 +155,42 @@ Partial Public Class Form1
                     AddHandler lbl.DoubleClick, AddressOf lbl_DoubleClick
                 End If
 
+                Dim mid_dt As DateTime = myDate._date(dtFrom.Month, 1, dtFrom.Year).AddMonths(1)
+                While mid_dt < new_dt
+                    If mid_dt.Year = year Then
+                        p = DateDiff(DateInterval.Day, dtFrom, dtTo) + 1
+                        Dim mid_num As Int32 = DateDiff(DateInterval.Day, dtFrom, mid_dt)
+                        lbl = New Label
+                        lbl.Name = cnt.ToString + "-" + Cont_Id + "-B"
+                        cnt = cnt + 1
+                        lbl.Font = fnt
+                        lbl.BorderStyle = BorderStyle.Fixed3D
+                        lbl.TextAlign = ContentAlignment.MiddleCenter
+                        lbl.Text = custName
+                        lbl.BackColor = clrBook
+                        lbl.ForeColor = clrForeColor
+                        lbl.Top = (p1 - 1) * (intSize) + intLeftPad + p1
+                        lbl.Left = intLeftPad + 1 - (mid_num) * (intSize + 1)
+                        lbl.Height = intSize - 2
+                        lbl.Width = (intSize + 1) * p - 2
+                        pnlMonth = New Panel
+                        pnlMonth = requestMonthTab(mid_dt)
+                        pnlMonth.Controls.Add(lbl)
+                        lbl.BringToFront()
+                        lbl.ContextMenu = Popup
+                        AddHandler lbl.MouseDown, AddressOf lbl_MouseDown
+                        AddHandler lbl.MouseUp, AddressOf lbl_MouseUp
+                        AddHandler lbl.MouseMove, AddressOf lbl_MouseMove
+                        AddHandler lbl.MouseHover, AddressOf lbl_MouseHover
+                        AddHandler lbl.Click, AddressOf lbl_Click
+                        AddHandler lbl.DoubleClick, AddressOf lbl_DoubleClick
+                    End If
+                    mid_dt = mid_dt.AddMonths(1)
+                End While
+
                 If dtTo.Year = year Then
                     p = DateDiff(DateInterval.Day, dtFrom, dtTo) + 1
-                    Dim p_num As Int32 = DateDiff(DateInterval.Day, dtFrom, from_dt) + 1
+                    Dim p_num As Int32 = DateDiff(DateInterval.Day, dtFrom, new_dt)
                     lbl = New Label
                     lbl.Name = cnt.ToString + "-" + Cont_Id + "-B"
                     cnt = cnt + 1

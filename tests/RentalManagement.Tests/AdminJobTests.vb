@@ -114,6 +114,7 @@ Public Class AdminJobTests
                        v.Close()
                    End Sub)
             Handle(main, "miVehicle_Click")
+            Assert.Equal(1, main.monthTab.TabPages(0).Controls.OfType(Of VScrollBar)().Count())
             Assert.Equal({"Van#X9#", "Sedan#Y2#"}, {main.Controls.Find("X9@1", True).First().Text, main.Controls.Find("Y2@2", True).First().Text})
             Dim car As DataRow = Rows("SELECT Car_Type, Engn_Pwr, Cost, Deposit, No_pmt, Pay_Amt, Insurance_Start, Insurance_End, Dt_Purchase, Dt_License, Del_Flag FROM MST_CAR WHERE Car_Num_Plate = 'Y2'")(0)
             Assert.Equal(New Object() {"Sedan", "1600", 20000.0, 500.0, 12.0, 900.0, #3/1/2026#, #3/1/2027#, #2/15/2026#, #2/20/2026#, "N"}, car.ItemArray)

@@ -194,6 +194,8 @@ Partial Public Class Form1
                             ' page.
                             Crreportdoc.PrintToPrinter(1, False, 0, 0)
                         End If
+                        Crreportdoc.Close()
+                        Crreportdoc.Dispose()
 
                     Case 2
                         RepView = New frmReportViewer
@@ -229,6 +231,8 @@ Partial Public Class Form1
                             Crreportdoc.PrintOptions.PrinterName = printerName
                             Crreportdoc.PrintToPrinter(1, False, 0, 0)
                         End If
+                        Crreportdoc.Close()
+                        Crreportdoc.Dispose()
                     Case 3
                         objCon = New connect
 
@@ -266,6 +270,8 @@ Partial Public Class Form1
                             Crreportdoc.PrintToPrinter(1, False, 0, 0)
 
                         End If
+                        Crreportdoc.Close()
+                        Crreportdoc.Dispose()
                     Case 4
                         objCon = New connect
                         objCon.Query = "SELECT PRE_BOOKING.PreBook_Date,PRE_BOOKING.Car_type,PRE_BOOKING.PreBook_Start, " & _
@@ -304,6 +310,8 @@ Partial Public Class Form1
                             Crreportdoc.PrintOptions.PrinterName = printerName
                             Crreportdoc.PrintToPrinter(1, False, 0, 0)
                         End If
+                        Crreportdoc.Close()
+                        Crreportdoc.Dispose()
                 End Select
 
             Case ToolBarButtons(12)

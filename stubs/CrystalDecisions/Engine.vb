@@ -40,6 +40,10 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
             PrintedCopies += nCopies
             LastPrinted = Me
         End Sub
+
+        ' No .rpt layout or print job is open, so closing has nothing to release.
+        Public Sub Close()
+        End Sub
     End Class
 
     Public Class ReportClass

@@ -152,6 +152,7 @@ Partial Public Class Form1
         If intretversion = DialogResult.Yes Then
             txtTodayReturnDt.Text = frmCalendar.Label1.Text
         End If
+        frmCalendar.Dispose()
 
     End Sub
 
@@ -180,6 +181,7 @@ Partial Public Class Form1
         If intretversion = DialogResult.Yes Then
             txtRentOutStart.Text = frmCalendar.Label1.Text
         End If
+        frmCalendar.Dispose()
 
 
     End Sub
@@ -193,6 +195,7 @@ Partial Public Class Form1
         If intretversion = DialogResult.Yes Then
             txtRentOutEnDt.Text = frmCalendar.Label1.Text
         End If
+        frmCalendar.Dispose()
 
     End Sub
 

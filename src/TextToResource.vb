@@ -47,6 +47,7 @@ Module TextToResource
             oWriter = New System.Resources.ResourceWriter(f_name + ".resources")
 
             Dim sr As New System.IO.StreamReader(folder)
+            Try
 
             ' Lee del archivo origen seccionando las palabras 
             ' con el delimitante tilde(~)
@@ -70,10 +71,12 @@ Module TextToResource
 
             End While
 
-            ' The resources are written out when the writer closes.
-            oWriter.Close()
+            Finally
+                ' The resources are written out when the writer closes.
+                oWriter.Close()
 
-            sr.Close()
+                sr.Close()
+            End Try
             Return 1
         Else
             Return 0

@@ -149,6 +149,7 @@ Public Class connect
         file = New FileStream(path, FileMode.Open, FileAccess.Read)
         strm = New StreamReader(file)
         constr = strm.ReadLine
+        strm.Close()
         ' With no "=", index is -1 and the whole trimmed line is used as the value.
         Dim index As Integer = constr.LastIndexOf("=")
         Dim str As String

@@ -72,6 +72,7 @@ Partial Public Class dialogIssueVehicle
 
         Dim objds As New DataSet
         objds = objCon.CRM_Find
+        If objds Is Nothing Then Exit Sub
         objFrm.dgPreBooking.DataSource = objds.Tables(0)
         If objFrm.ShowDialog(Me) = DialogResult.Yes Then
 
@@ -198,7 +199,7 @@ Partial Public Class dialogIssueVehicle
         ds = objCon.CRM_Find
         ' Only the first MST_TAX row is read. A NULL column leaves that rate at its previous
         ' value, which is 0 on first load.
-        If ds.Tables(0).Rows.Count > 0 Then
+        If ds IsNot Nothing AndAlso ds.Tables(0).Rows.Count > 0 Then
             If Not IsDBNull(ds.Tables(0).Rows(0)("Tax_Rate")) Then
                 dblTax = Val(ds.Tables(0).Rows(0)("Tax_Rate"))
             End If
@@ -222,7 +223,7 @@ Partial Public Class dialogIssueVehicle
         ds = objCon.CRM_Find
 
         'check that dataset contains data
-        If ds.Tables(0).Rows.Count > 0 Then
+        If ds IsNot Nothing AndAlso ds.Tables(0).Rows.Count > 0 Then
             'load data in combo
             For intI = 0 To ds.Tables(0).Rows.Count - 1
                 ' Items are formatted as "[id]  name", so code reading the selected partner has to
@@ -238,7 +239,7 @@ Partial Public Class dialogIssueVehicle
         ds = objCon.CRM_Find
 
         'check that dataset contains data
-        If ds.Tables(0).Rows.Count > 0 Then
+        If ds IsNot Nothing AndAlso ds.Tables(0).Rows.Count > 0 Then
             'load data in combo
             For intI = 0 To ds.Tables(0).Rows.Count - 1
                 cboxCarType.Items.Add(ds.Tables(0).Rows(intI)(0))
@@ -251,7 +252,7 @@ Partial Public Class dialogIssueVehicle
         ds = objCon.CRM_Find
 
         'check that dataset contains data
-        If ds.Tables(0).Rows.Count > 0 Then
+        If ds IsNot Nothing AndAlso ds.Tables(0).Rows.Count > 0 Then
             'load data in combo
             For intI = 0 To ds.Tables(0).Rows.Count - 1
                 cboxNumPlate.Items.Add(ds.Tables(0).Rows(intI)(0))
@@ -281,7 +282,7 @@ Partial Public Class dialogIssueVehicle
         ds = objCon.CRM_Find
 
         'check that dataset contains data
-        If ds.Tables(0).Rows.Count > 0 Then
+        If ds IsNot Nothing AndAlso ds.Tables(0).Rows.Count > 0 Then
             'load data in combo
             cboxClass.DisplayMember = "Class"
             cboxClass.DataSource = ds.Tables(0)

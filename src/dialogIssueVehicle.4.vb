@@ -14,13 +14,13 @@ Partial Public Class dialogIssueVehicle
         Dim Booked As Integer
         For Each ctl In gboxBook_Dtl.Controls
             If TypeOf ctl Is TextBox Then
-                txt = New TextBox
+                txt = CType(ctl, TextBox)
                 txt.Text = ""
             End If
         Next
         For Each control In gboxPayments.Controls
             If TypeOf control Is TextBox Then
-                txtBox = New TextBox
+                txtBox = CType(control, TextBox)
                 txtBox.Text = ""
             End If
         Next
@@ -341,7 +341,7 @@ Partial Public Class dialogIssueVehicle
                         ' When nothing is due or the customer has overpaid, the amount is taken
                         ' back out of the deposit. Example: due -50 and amount 50 give deposit -50
                         ' and due 0.
-                        If Val(txtDue.Text) <= Val(frmPayment.txtAmount.Text) Then
+                        If -Val(txtDue.Text) >= Val(frmPayment.txtAmount.Text) Then
                             amountIsChanged = True
                             strDepType = frmPayment.lblPayment.Text
                             dblPayment = CDbl(frmPayment.txtAmount.Text)
@@ -364,6 +364,7 @@ Partial Public Class dialogIssueVehicle
         Else
             txtDeposit.Text = deposit2
         End If
+        frmPayment.Dispose()
     End Sub
 #End Region
 #Region " txt_Changed "

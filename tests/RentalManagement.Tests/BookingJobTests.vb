@@ -317,6 +317,8 @@ Public Class BookingJobTests
                     dlg.txtAgPrice.Text = "50"
                     Handle(dlg, "txtAgPrice_LostFocus")
                     Assert.Equal({"57.5", "-42.5", "Refund..."}, {dlg.txtTotal.Text, dlg.txtDue.Text, dlg.btnPayment.Text})
+                    Pay(dlg, "CASH", "50")
+                    Assert.Equal("-42.5", dlg.txtDue.Text)
                     Pay(dlg, "CASH", "42.5")
                     Answer(Ok)
                     Handle(dlg, "btnSave_Click")

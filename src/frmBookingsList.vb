@@ -36,6 +36,7 @@ Partial Public Class frmBookingsList
 
     Private Sub dglist_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Me.Enabled = False
+        Try
         Dim intSlctRow As Integer = dglist.CurrentRowIndex
         If intSlctRow <> -1 Then
             strClassID = dglist.Item(intSlctRow, 0).ToString
@@ -63,6 +64,9 @@ Partial Public Class frmBookingsList
         Else
             Me.Enabled = True
         End If
+        Finally
+            Me.Enabled = True
+        End Try
 
     End Sub
 

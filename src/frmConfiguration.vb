@@ -320,7 +320,7 @@ Partial Public Class frmConfiguration
             If Trim(txtClass.Text) = "" Then
                 MsgBox(messages(14))
                 txtClass.Focus()
-            ElseIf Char.IsLetter(txtClass.Text) = False Then
+            ElseIf System.Text.RegularExpressions.Regex.IsMatch(txtClass.Text, "^\p{L}+$") = False Then
                 MsgBox(messages(15))
                 txtClass.Focus()
             ElseIf CheckInput.isRational(txtStartNumber.Text, 999999) = False Then
@@ -364,9 +364,10 @@ Partial Public Class frmConfiguration
         OpenFileDialog1.InitialDirectory = ".\"
         OpenFileDialog1.Filter = "Bitmap Files(*.bmp)|*.bmp|JPG Files ( *.jpg)|*.jpg |JPEG Files (*.jpeg)|*.jpeg |All Files (*.*)|*.*"
         'Open the Dialog box
-        OpenFileDialog1.ShowDialog()
-        'Add path to the given Logo textbox
-        txtLogo.Text = OpenFileDialog1.FileName
+        If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            'Add path to the given Logo textbox
+            txtLogo.Text = OpenFileDialog1.FileName
+        End If
 
     End Sub
 
@@ -680,8 +681,25 @@ Partial Public Class frmConfiguration
         'Post: Changing the controls
         '************************************************************************
 
+        'Change to the Business tab
+        If tabConfig.SelectedIndex = 0 Then
+            objCon = New connect
+            objCon.Query = " select * from MST_BUSINESS"
+            dsBusiness = objCon.CRM_Find()
+            If dsBusiness.Tables(0).Rows.Count > 0 Then
+                btnEdit.Enabled = True
+                btnSave.Enabled = False
+            Else
+                btnSave.Enabled = True
+                btnEdit.Enabled = False
+            End If
+        End If
+
         'Change to the Tax tab
         If tabConfig.SelectedIndex = 1 Then
+            objCon = New connect
+            objCon.Query = " select * from MST_TAX"
+            dsTax = objCon.CRM_Find()
             If dsTax.Tables(0).Rows.Count > 0 Then
                 btnEdit.Enabled = True
                 btnReset.Enabled = False

@@ -19,8 +19,17 @@ Public Class AdminJobTests
         Using f As New frmConfiguration
             f.Show()
             f.txtBusiness.Text = "Cars" : f.txtAddress.Text = "Main St" : f.txtphone1.Text = "555"
-            f.OpenFileDialog1.FileName = "logo.bmp"
-            Answer(Ok)
+            Dim logo As String = IO.Path.Combine(IO.Path.GetTempPath(), "logo.bmp")
+            IO.File.WriteAllText(logo, "")
+            f.OpenFileDialog1.FileName = logo
+            Answer(Sub(d)
+                       ' Mono's file dialog takes the Open button's click; it is clicked until the dialog closes.
+                       Dim accept As New Timer With {.Interval = 100}
+                       AddHandler accept.Tick, Sub()
+                                                   If d.Visible Then CType(d.AcceptButton, Button).PerformClick() Else accept.Stop()
+                                               End Sub
+                       accept.Start()
+                   End Sub)
             Handle(f, "btnSelect_Click")
             Answer(Ok)
             Handle(f, "btnSave_Click")

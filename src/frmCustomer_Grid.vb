@@ -167,7 +167,7 @@ Public Class frmCustomer_Grid
                 objCtrl.Text = ""
             End If
         Next
-        objCon.Query = "Select Cust_ID from CUSTOMER "
+        objCon.Query = "Select Cust_ID from CUSTOMER order by Cust_ID"
         ds = New DataSet
         ds = objCon.CRM_Find
         strCustId = "CID"
@@ -180,6 +180,9 @@ Public Class frmCustomer_Grid
     End Sub
 
     Private Sub lviewCustomer_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lviewCustomer.SelectedIndexChanged
+        If lviewCustomer.SelectedItems.Count = 0 Then
+            Exit Sub
+        End If
         For i As Integer = 0 To lviewCustomer.Items.Count - 1
             If lviewCustomer.Items(i).Selected Then
                 rowIndex = i

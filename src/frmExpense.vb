@@ -72,7 +72,10 @@ Public Class frmExpense
                 strQry = strQry & " AND DTL_EXPENSE.Car_Num_Plate like '%" & search & "%'"
             End If
             If rbtnCost.Checked Then
-                strQry = strQry & " AND Expns_Cost = " & CostLiteral(search)
+                Dim cost As Decimal
+                If Decimal.TryParse(Trim(search), NumberStyles.Number, CultureInfo.InvariantCulture, cost) Then
+                    strQry = strQry & " AND Expns_Cost = " & CostLiteral(search)
+                End If
             End If
             If rbtnExpense.Checked Then
                 strQry = strQry & " AND Expns_Type like '%" & search & "%'"
@@ -235,6 +238,7 @@ Public Class frmExpense
                 dsExpns = objCon.CRM_Find
                 strExpnsId = "EXP"
                 strExpnsId = strExpnsId & IDString(dsExpns.Tables(0).Rows.Count, 6)
+                strExpId = strExpnsId
                 strQry1 = " insert into DTL_EXPENSE (Business_ID,Expns_Id,Expns_Date,Expns_Type,Expns_SubType, " _
                 & " Expns_Cost,Car_Num_Plate"
                 If Trim(txtSupplier.Text) <> "" Then
@@ -274,7 +278,7 @@ Public Class frmExpense
     Function IDString(ByVal count As Integer, ByVal digits As Integer)
         Dim idNumber As Integer = 0
         objCon = New connect
-        objCon.Query = "SELECT expns_ID from DTL_EXPENSE"
+        objCon.Query = "SELECT expns_ID from DTL_EXPENSE ORDER BY expns_ID"
         Dim dsID As New DataSet()
         dsID = objCon.CRM_Find()
         Dim finalID As String

@@ -149,6 +149,18 @@ Public Class RecordJobTests
             Handle(form, "btnDelete_Click")
             Assert.Equal("Y", Scalar("SELECT Del_Flag FROM DTL_EXPENSE"))
             Assert.Equal(0, CType(form.dgExpense.DataSource, DataTable).Rows.Count)
+
+            ' Delete right after an insert removes the new expense.
+            Handle(form, "btnInsert_Click")
+            Answer(Pick(day))
+            Handle(form, "btnDate_Click")
+            form.txtNumPlate.Text = "Y2"
+            form.txtValue.Text = "9"
+            Answer(Ok)
+            Handle(form, "btnSave_Click")
+            Answer(Yes)
+            Handle(form, "btnDelete_Click")
+            Assert.Equal("Y", Scalar("SELECT Del_Flag FROM DTL_EXPENSE WHERE Car_Num_Plate = 'Y2'"))
         End Using
     End Sub
 

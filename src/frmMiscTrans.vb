@@ -73,6 +73,7 @@ Public Class frmMiscTrans
 
     Private Sub lvTrans_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lvTrans.SelectedIndexChanged
         Dim i As Integer
+        rowIndex = -1
         For i = 0 To lvTrans.Items.Count - 1
             If lvTrans.Items(i).Selected = True Then
                 rowIndex = i
@@ -155,6 +156,7 @@ Public Class frmMiscTrans
         If calen.ShowDialog(Me) = DialogResult.Yes Then
             txtdate.Text = calen.Label1.Text
         End If
+        calen.Dispose()
     End Sub
 
     Private Sub txtdate_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtdate.Click
@@ -162,6 +164,7 @@ Public Class frmMiscTrans
         If calen.ShowDialog(Me) = DialogResult.Yes Then
             txtdate.Text = calen.Label1.Text
         End If
+        calen.Dispose()
     End Sub
 
     Private Sub lvTrans_ColumnClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lvTrans.ColumnClick
@@ -173,6 +176,7 @@ Public Class frmMiscTrans
         If calen.ShowDialog(Me) = DialogResult.Yes Then
             txtSearchDate.Text = calen.Label1.Text
         End If
+        calen.Dispose()
     End Sub
 
     Private Sub txtSearchDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSearchDate.Click
@@ -180,6 +184,7 @@ Public Class frmMiscTrans
         If calen.ShowDialog(Me) = DialogResult.Yes Then
             txtSearchDate.Text = calen.Label1.Text
         End If
+        calen.Dispose()
     End Sub
 
     Private Sub txtSearchDate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSearchDate.TextChanged

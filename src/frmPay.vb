@@ -270,7 +270,7 @@ Public Class frmPay
                 If dep_type = "CASH" And dep_type <> lblPayment.Text Then
 
                     'Use Query to Get the ExpnsID from the Expense table
-                    objCon.Query = "Select Expns_ID from DTL_Expense"
+                    objCon.Query = "Select Expns_ID from DTL_Expense order by Expns_ID"
 
                     'Create new Instance for DataSet
                     dsExpense = New DataSet
@@ -347,7 +347,7 @@ Public Class frmPay
                 btnEdit.Enabled = False
 
                 'The Query is used to display the Updated details of the Payment Details in the Data Grid  
-                objCon.Query = "Select Pay_Id as [Cont ID],Pay_Date as [Pay Date],Car_Num_Plate as [Car Number], TotalAmount as [Total Amount],Amount as [Due Amount], Payment,Dep_Type as [Deposit Type],Details,Payment_ID as [PayUniqueID] from PAYMENT_DETAILS where Pay_ID = '" & SqlText(lblContID.Text) & "' "
+                objCon.Query = "Select Pay_Id as [Cont ID],Pay_Date as [Pay Date],Car_Num_Plate as [Car Number], TotalAmount as [Total Amount],Amount as [Due Amount], Payment,Dep_Type as [Deposit Type],Details,Payment_ID as [PayUniqueID] from PAYMENT_DETAILS where Pay_ID = '" & SqlText(strContID) & "' "
                 ' Rebinding shows the shifted due amounts. The click handler reads its columns
                 ' from this grid.
                 ds = New DataSet
@@ -362,8 +362,7 @@ Public Class frmPay
             MsgBox(ex.ToString)
         End Try
 
-        ' Set after the reload query, because that query still reads the contract ID from this
-        ' label.
+        ' Set after the reload query, which takes the contract ID from the selected row.
         lblContID.Text = "OK"               'To capture OK after Edit Button is clicked
 
     End Sub

@@ -273,6 +273,7 @@ Public Class BookingJobTests
     <Fact>
     Public Sub PaymentRowIsEditedWithItsCommissionAndTheContract()
         Booked()
+        Dim listed As Integer
         Dim commission = Function() Rows("SELECT Expns_Id, Expns_Cost FROM DTL_EXPENSE").Cast(Of DataRow)().Select(Function(r) r(0) & "=" & Math.Round(CDbl(r(1)), 2)).SingleOrDefault()
         Using main As New Form1
             main.Show()
@@ -287,11 +288,16 @@ Public Class BookingJobTests
                                    p.lbPaymentType.SelectedItem = change.Split(" "c)(0)
                                    p.txtAmount.Text = change.Split(" "c)(1)
                                    Handle(p, "btnEdit_Click")
+                                   If change = "CASH 80" Then
+                                       Handle(p, "dgPayDtl_Click")
+                                       Handle(p, "btnEdit_Click")
+                                       listed = CType(p.dgPayDtl.DataSource, DataTable).Rows.Count
+                                   End If
                                    f.DialogResult = DialogResult.OK
                                End Sub)
                         Handle(dlg, "btnPayment_Click")
                         If change = "VISA 80" Then Assert.Equal("EXP0000001=2.4", commission())
-                        If change = "CASH 80" Then Assert.Null(commission())
+                        If change = "CASH 80" Then Assert.Equal({Nothing, 1}, {commission(), listed})
                     Next
                     Assert.Equal({"50", "180"}, {dlg.txtDeposit.Text, dlg.txtDue.Text})
                 End Sub)

@@ -35,6 +35,6 @@ Public Class frmTest
         For cont = 0 To (pathitem.GetUpperBound(0) - 1)
             path = path & pathitem(cont) & "\"
         Next
-        path = path & "\" & "DB_CRM.mdb"
+        path = path & "DB_CRM.mdb"
     End Sub
 End Class

@@ -40,10 +40,14 @@ Public Class printPlaner
 
     Private Sub CaptureScreen()
 
-        Dim myForm As New Form1
+        Dim myForm As Form1 = Nothing
+        For Each openForm As Form In Application.OpenForms
+            If TypeOf openForm Is Form1 Then myForm = DirectCast(openForm, Form1)
+        Next
 
         Dim myGraphics As Graphics = myForm.monthTab.TabPages.Item(4).CreateGraphics()
         Dim s As Size = myForm.monthTab.TabPages.Item(4).Size
+        If memoryImage IsNot Nothing Then memoryImage.Dispose()
         memoryImage = New Bitmap(s.Width, s.Height, myGraphics)
         Dim memoryGraphics As Graphics = Graphics.FromImage(memoryImage)
         ' Both device contexts stay locked until ReleaseHdc, so no other drawing may use these
@@ -55,6 +59,8 @@ Public Class printPlaner
         BitBlt(dc2, myForm.monthTab.TabPages.Item(4).Left, myForm.monthTab.TabPages.Item(4).Top, myForm.monthTab.TabPages.Item(4).ClientRectangle.Width - 30, myForm.monthTab.TabPages.Item(4).ClientRectangle.Height - 50, dc1, 0, 0, 13369376)
         myGraphics.ReleaseHdc(dc1)
         memoryGraphics.ReleaseHdc(dc2)
+        memoryGraphics.Dispose()
+        myGraphics.Dispose()
     End Sub
 
     Private Declare Function BitBlt Lib "gdi32.dll" (ByVal hdcDest As IntPtr, ByVal nXDest As Integer, ByVal nYDest As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hdcSrc As IntPtr, ByVal nXSrc As Integer, ByVal nYSrc As Integer, ByVal dwRop As Integer) As Long

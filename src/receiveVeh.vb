@@ -121,8 +121,8 @@ Public Class receiveVeh
             strMessage = messages(2)
         ElseIf Trim(txtDate.Text) = "" Then
             strMessage = messages(3)
-        ElseIf cboxContID.Text <> "" Then
-            strMessage = messages(4)
+        ElseIf cboxContID.Text = "" Then
+            strMessage = messages(5)
         Else
             canReceive = True
         End If

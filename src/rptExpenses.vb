@@ -60,6 +60,8 @@ Public Class rptExpenses
             rpt.PrintOptions.PrinterName = printerName
             rpt.PrintToPrinter(1, False, 0, 0)
         End If
+        rpt.Close()
+        rpt.Dispose()
     End Sub
 
     Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click

@@ -36,6 +36,8 @@ Public Class rptIncome
             ' This prints one uncollated copy, and 0 to 0 means all pages.
             rpt.PrintToPrinter(1, False, 0, 0)
         End If
+        rpt.Close()
+        rpt.Dispose()
     End Sub
 
     Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click

@@ -76,14 +76,15 @@ Public Class rptIncomePerClass
     End Sub
 
     ''' <summary>
-    ''' fillData must run first, because it refills the summary table and sets ds before the report
-    ''' is bound.
+    ''' fillData must run first, because it refills the summary table that the report's rows are
+    ''' read from.
     ''' </summary>
     Private Function bindReport()
         fillData()
         sqlqry = " SELECT `IncomeperClass`.`Class`, `IncomeperClass`.`Income` FROM   `IncomeperClass` `IncomeperClass` ORDER BY `IncomeperClass`.`Class`, `IncomeperClass`.`Income`"
         objCon = New connect
         objCon.Query = sqlqry
+        ds = objCon.CRM_Find
         rpt = New CRIncomePerClass
         ' Points the report table at the database file found next to the executable.
         rpt.Database.Tables("IncomePerClass").Location = path
@@ -205,7 +206,7 @@ Public Class rptIncomePerClass
                     ' A contract with no total charge still adds a row, with income 0.
                     income = 0.0
                 End If
-                objCon.nonQuery = "Insert into IncomeperClass values ('" & Replace(cartype, "'", "''") & "'," & income & " )"
+                objCon.nonQuery = "Insert into IncomeperClass values ('" & Replace(cartype, "'", "''") & "'," & income.ToString(System.Globalization.CultureInfo.InvariantCulture) & " )"
                 objCon.CRM_Save()
             Next
         End If

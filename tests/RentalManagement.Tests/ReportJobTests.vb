@@ -79,7 +79,7 @@ Public Class ReportJobTests
             Dim rpt As CrystalDecisions.CrystalReports.Engine.ReportDocument = Preview(f)
             Assert.Equal("A", Scalar("SELECT Class FROM IncomeperClass WHERE Income = 300"))
             Assert.Equal(1L, Scalar("SELECT count(*) FROM IncomeperClass"))
-            Assert.Equal("A1001", rpt.DataSource.Tables(0).Rows.Cast(Of DataRow)().Single()(0))
+            Assert.Equal("A", rpt.DataSource.Tables(0).Rows.Cast(Of DataRow)().Single()(0))
             Assert.EndsWith("DB_CRM.mdb", rpt.Database.Tables("IncomePerClass").Location)
         End Using
     End Sub

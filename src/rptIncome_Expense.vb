@@ -44,6 +44,7 @@ Public Class rptIncome_Expense
                      " ORDER BY Annual_Income_Expanse.Car_Type, Annual_Income_Expanse.Car_Num_Plate, " & _
                      " Annual_Income_Expanse.Expns_Type "
             objCon.Query = sqlqry
+            Me.ds = objCon.CRM_Find
             rpt = New CRAnnualIncomeExpanse
             ' The report reads its table from the Access file whose path is worked out in the Load
             ' handler.
@@ -103,10 +104,10 @@ Public Class rptIncome_Expense
             ' "ALL" as car type sets no selection formula, so every row of the table is shown.
             If cboxCar.Text <> "ALL" Then
                 If cboxNumPlate.Text = "ALL" Then
-                    rpt.DataDefinition.RecordSelectionFormula = "{Annual_Income_Expanse.Car_Type} = '" & cboxCar.Text & "'"
+                    rpt.DataDefinition.RecordSelectionFormula = "{Annual_Income_Expanse.Car_Type} = '" & Replace(cboxCar.Text, "'", "''") & "'"
                 Else
-                    rpt.DataDefinition.RecordSelectionFormula = "{Annual_Income_Expanse.Car_Type} = '" & cboxCar.Text & "' AND " & _
-                    " {Annual_Income_Expanse.Car_Num_Plate} = '" & cboxNumPlate.Text & "'"
+                    rpt.DataDefinition.RecordSelectionFormula = "{Annual_Income_Expanse.Car_Type} = '" & Replace(cboxCar.Text, "'", "''") & "' AND " & _
+                    " {Annual_Income_Expanse.Car_Num_Plate} = '" & Replace(cboxNumPlate.Text, "'", "''") & "'"
                 End If
             End If
         End If
@@ -192,6 +193,7 @@ Public Class rptIncome_Expense
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
 
         bindreport()
+        If rpt Is Nothing Then Exit Sub
         PrintDialog1.Document = PrintDocument1
         PrintDialog1.ShowHelp = True
 

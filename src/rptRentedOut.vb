@@ -112,6 +112,7 @@ Public Class rptRentedOut
 
         objCon = New connect
         objCon.Query = sqlqry
+        ds = objCon.CRM_Find
 
         rpt = New CRRentedout
         ' Points both report tables at the database file found in Load. bindReport therefore needs

@@ -80,6 +80,8 @@ Public Class rptReturnToday
             ' Prints one uncollated copy. A page range of 0 to 0 prints every page.
             rpt.PrintToPrinter(1, False, 0, 0)
         End If
+        rpt.Close()
+        rpt.Dispose()
 
     End Sub
     ''' <summary>
@@ -96,7 +98,7 @@ Public Class rptReturnToday
 
         ' This query has no WHERE clause. The record selection formula below applies the date
         ' and delete-flag filter.
-        sqlqry = "SELECT CONTRACT.Cont_Start,CONTRACT.Cont_end,CONTRACT.place_returned,MST_CAR.Car_Num_Plate," & _
+        sqlqry = "SELECT CONTRACT.Cont_Start,CONTRACT.Cont_end,CONTRACT.place_returned,CONTRACT.Del_Flag,MST_CAR.Car_Num_Plate," & _
         "MST_CAR.Car_Type FROM CONTRACT CONTRACT INNER JOIN MST_CAR MST_CAR ON CONTRACT.Business_ID = MST_CAR.Business_ID" & _
         " AND CONTRACT.Car_Num_Plate = MST_CAR.Car_Num_Plate "
 
@@ -123,8 +125,8 @@ Public Class rptReturnToday
         Dim ds2 As New DataSet
         ds2 = objCon.CRM_Find()
         conttel = False
-        ' Only the first business row is read. With no row, none of the five header parameters
-        ' is set here.
+        ' Only the first business row is read. With no row, the five header parameters are
+        ' set with empty values.
         If ds2.Tables(0).Rows.Count > 0 Then
             If Not IsDBNull(ds2.Tables(0).Rows(0)("business_name")) Then business = ds2.Tables(0).Rows(0)("business_name")
             If Not IsDBNull(ds2.Tables(0).Rows(0)("email")) Then email = ds2.Tables(0).Rows(0)("email")
@@ -154,14 +156,12 @@ Public Class rptReturnToday
             End If
             If Not IsDBNull(ds2.Tables(0).Rows(0)("fax_No")) Then fax = ds2.Tables(0).Rows(0)("fax_No")
 
-
-            rpt.SetParameterValue("business", business)
-            rpt.SetParameterValue("Email", email)
-            rpt.SetParameterValue("Address", address)
-            rpt.SetParameterValue("Phone", phone)
-            rpt.SetParameterValue("Fax", fax)
-
         End If
+        rpt.SetParameterValue("business", business)
+        rpt.SetParameterValue("Email", email)
+        rpt.SetParameterValue("Address", address)
+        rpt.SetParameterValue("Phone", phone)
+        rpt.SetParameterValue("Fax", fax)
         rpt.SetDataSource(ds)
         ' Quotes are doubled so an apostrophe in the date text cannot end the Crystal string
         ' literal.

@@ -98,6 +98,7 @@ Public Class rptpartner
 
         objCon = New connect()
         objCon.Query = sqlqry
+        ds = objCon.CRM_Find()
 
         rpt = New CRPrtnrcommisn()
         ' Every table the report reads is pointed at the database file beside the executable.

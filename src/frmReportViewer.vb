@@ -45,4 +45,13 @@ Public Class frmReportViewer
         crv.ShowCloseButton = True
     End Sub
 
+    Private Sub frmReportViewer_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' The viewer is the last user of the report it was handed, so the report is released here.
+        Dim report As ReportDocument = TryCast(crv.ReportSource, ReportDocument)
+        If Not report Is Nothing Then
+            report.Close()
+            report.Dispose()
+        End If
+    End Sub
+
 End Class

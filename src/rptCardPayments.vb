@@ -84,6 +84,8 @@ Public Class rptCardPayments
             ' Prints one uncollated copy, and pages 0 to 0 means all pages.
             rpt.PrintToPrinter(1, False, 0, 0)
         End If
+        rpt.Close()
+        rpt.Dispose()
 
     End Sub
 

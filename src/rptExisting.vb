@@ -64,6 +64,8 @@ Public Class rptExisting
             ' One copy, not collated; page range 0 to 0 prints all pages.
             rpt.PrintToPrinter(1, False, 0, 0)
         End If
+        rpt.Close()
+        rpt.Dispose()
     End Sub
     ''' <summary>
     ''' Each call builds a new report from the current date text.

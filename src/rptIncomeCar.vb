@@ -49,6 +49,8 @@ Public Class rptIncomeCar
             ' Prints one copy, uncollated. Pages 0 to 0 means all pages.
             rpt.PrintToPrinter(1, False, 0, 0)
         End If
+        rpt.Close()
+        rpt.Dispose()
     End Sub
 
     Private Sub rptIncomeCar_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

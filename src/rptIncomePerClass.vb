@@ -45,6 +45,8 @@ Public Class rptIncomePerClass
             ' Prints one uncollated copy; start and end pages of 0 print every page.
             rpt.PrintToPrinter(1, False, 0, 0)
         End If
+        rpt.Close()
+        rpt.Dispose()
     End Sub
 
     Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click

@@ -75,6 +75,8 @@ Public Class rptRentedOut
             ' Prints one uncollated copy. A page range of 0, 0 prints all pages.
             rpt.PrintToPrinter(1, False, 0, 0)
         End If
+        rpt.Close()
+        rpt.Dispose()
     End Sub
 
     Private Function bindReport()

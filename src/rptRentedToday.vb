@@ -71,6 +71,8 @@ Public Class rptRentedToday
             rpt.PrintOptions.PrinterName = selectprinter
             ' Prints one uncollated copy; the 0, 0 page range prints all pages.
             rpt.PrintToPrinter(1, False, 0, 0)
+            rpt.Close()
+            rpt.Dispose()
         Else
             Exit Sub
         End If

@@ -82,6 +82,8 @@ Public Class rptpartner
             ' One copy, not collated; a start and end page of 0 prints all pages.
             rpt.PrintToPrinter(1, False, 0, 0)
         End If
+        rpt.Close()
+        rpt.Dispose()
     End Sub
 
     Private Function bindReport()

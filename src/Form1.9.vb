@@ -273,6 +273,7 @@ Partial Public Class Form1
         If frmCalDia = DialogResult.Yes Then
             txtTodayIssuedt.Text = frmCalendar.Label1.Text
         End If
+        frmCalendar.Dispose()
     End Sub
 
     Private Sub miExpense_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miExpense.Click

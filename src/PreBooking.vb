@@ -52,6 +52,7 @@ Public Class PreBooking
         If (dResult = DialogResult.Yes) Then
             txtStart.Text = dlg.Label1.Text
         End If
+        dlg.Dispose()
 
     End Sub
     '**********************************************************************************************
@@ -161,6 +162,7 @@ Public Class PreBooking
             If (dResult = DialogResult.Yes) Then
                 txtEnd.Text = dlg.Label1.Text
             End If
+            dlg.Dispose()
         End If
 
     End Sub

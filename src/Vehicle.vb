@@ -20,6 +20,7 @@ Public Class Vehicle
         If mycal.ShowDialog() = DialogResult.Yes Then
             txtInsStart.Text = mycal.Label1.Text
         End If
+        mycal.Dispose()
 
     End Sub
 
@@ -29,6 +30,7 @@ Public Class Vehicle
         If mycal.ShowDialog() = DialogResult.Yes Then
             txtInsEnd.Text = mycal.Label1.Text
         End If
+        mycal.Dispose()
 
     End Sub
 
@@ -38,6 +40,7 @@ Public Class Vehicle
         If mycal.ShowDialog() = DialogResult.Yes Then
             txtDtPurchase.Text = mycal.Label1.Text
         End If
+        mycal.Dispose()
 
     End Sub
 
@@ -47,6 +50,7 @@ Public Class Vehicle
         If mycal.ShowDialog() = DialogResult.Yes Then
             txtDtLicense.Text = mycal.Label1.Text
         End If
+        mycal.Dispose()
 
     End Sub
 

@@ -47,6 +47,7 @@ Partial Public Class dialogIssueVehicle
         If (result = DialogResult.Yes) Then
             Me.txtStart.Text = frm.Label1.Text
         End If
+        frm.Dispose()
 
     End Sub
 
@@ -60,6 +61,7 @@ Partial Public Class dialogIssueVehicle
         If (result = DialogResult.Yes) Then
             Me.txtReturn.Text = frm.Label1.Text
         End If
+        frm.Dispose()
     End Sub
 
     'Code to Edit customer and contract details

@@ -26,6 +26,7 @@ Public Class frmExpense
         If frm.ShowDialog(Me) = DialogResult.Yes Then
             txtDate.Text = frm.Label1.Text
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub btnCarNumber_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCarNumber.Click

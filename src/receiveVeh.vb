@@ -41,6 +41,7 @@ Public Class receiveVeh
             txtDate.Text = strDate
 
         End If
+        objCal.Dispose()
 
     End Sub
 

@@ -22,6 +22,7 @@ Public Class rptExisting
         If objP.ShowDialog(Me) = DialogResult.Yes Then
             txtDatefrom.Text = CStr(objP.Label1.Text)
         End If
+        objP.Dispose()
 
     End Sub
 

@@ -530,7 +530,7 @@ Partial Public Class dialogIssueVehicle
 
                             Else
                                 objCon = New connect
-                                objCon.Query = "select expns_Id from dtl_expense"
+                                objCon.Query = "select expns_Id from dtl_expense order by expns_Id"
                                 ds = New DataSet()
                                 ds = objCon.CRM_Find()
 

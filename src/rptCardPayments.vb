@@ -123,8 +123,8 @@ Public Class rptCardPayments
         ' comma records whether Tel1 already holds a number, so the numbers join as "a,b,c" with
         ' no leading comma. If Tel_No1 is null, Tel_No2 starts the list.
         comma = False
-        ' Header parameters are set only when mst_business has a row, and only its first row is
-        ' used.
+        ' Only the first mst_business row is used. With no row, the header parameters are set
+        ' empty.
         If ds1.Tables(0).Rows.Count > 0 Then
             If Not IsDBNull(ds1.Tables(0).Rows(0).Item("business_name")) Then business = ds1.Tables(0).Rows(0).Item("business_name")
             If Not IsDBNull(ds1.Tables(0).Rows(0).Item("email")) Then eMail = ds1.Tables(0).Rows(0).Item("email")
@@ -149,12 +149,12 @@ Public Class rptCardPayments
                 End If
             End If
             If Not IsDBNull(ds1.Tables(0).Rows(0).Item("fax_No")) Then Fax = ds1.Tables(0).Rows(0).Item("fax_No")
-            rpt.SetParameterValue("business", business)
-            rpt.SetParameterValue("Email", eMail)
-            rpt.SetParameterValue("Address", address)
-            rpt.SetParameterValue("Phone", Tel1)
-            rpt.SetParameterValue("Fax", Fax)
         End If
+        rpt.SetParameterValue("business", business)
+        rpt.SetParameterValue("Email", eMail)
+        rpt.SetParameterValue("Address", address)
+        rpt.SetParameterValue("Phone", Tel1)
+        rpt.SetParameterValue("Fax", Fax)
 
         rpt.SetDataSource(ds)
 

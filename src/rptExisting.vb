@@ -101,7 +101,7 @@ Public Class rptExisting
         dsBusiness = New DataSet
         dsBusiness = objCon.CRM_Find()
         firstAdd = False
-        ' When mst_business has no rows, none of the header parameters are set.
+        ' When mst_business has no rows, the header parameters are set empty.
         If dsBusiness.Tables(0).Rows.Count > 0 Then
             If Not IsDBNull(dsBusiness.Tables(0).Rows(0)("business_name")) Then business = dsBusiness.Tables(0).Rows(0)("business_name")
             If Not IsDBNull(dsBusiness.Tables(0).Rows(0)("email")) Then email = dsBusiness.Tables(0).Rows(0)("email")
@@ -126,13 +126,12 @@ Public Class rptExisting
                 End If
             End If
             If Not IsDBNull(dsBusiness.Tables(0).Rows(0)("fax_No")) Then fax = dsBusiness.Tables(0).Rows(0)("fax_No")
-            rpt.SetParameterValue("business", business)
-            rpt.SetParameterValue("Email", email)
-            rpt.SetParameterValue("Address", address)
-            rpt.SetParameterValue("Phone", phone)
-            rpt.SetParameterValue("Fax", fax)
-
         End If
+        rpt.SetParameterValue("business", business)
+        rpt.SetParameterValue("Email", email)
+        rpt.SetParameterValue("Address", address)
+        rpt.SetParameterValue("Phone", phone)
+        rpt.SetParameterValue("Fax", fax)
         rpt.SetDataSource(ds)
         ' Keep this window in step with the heading above: start date exclusive, start plus 30
         ' days inclusive. Rows with Del_Flag other than 'N' are left out.

@@ -111,7 +111,7 @@ Public Class rptExpenses
         Dim gotnumber As Boolean
         gotnumber = False
 
-        ' Only the first business row is read; with no row, none of the header parameters are set.
+        ' Only the first business row is read; with no row, the header parameters are set empty.
         If dsBusiness.Tables(0).Rows.Count > 0 Then
 
             If Not IsDBNull(dsBusiness.Tables(0).Rows(0).Item("business_name")) Then
@@ -151,13 +151,12 @@ Public Class rptExpenses
                 Fax = dsBusiness.Tables(0).Rows(0).Item("fax_No")
             End If
 
-            rpt.SetParameterValue("business", BusinessName)
-            rpt.SetParameterValue("Email", Email)
-            rpt.SetParameterValue("Address", Address)
-            rpt.SetParameterValue("Phone", Telno1)
-            rpt.SetParameterValue("Fax", Fax)
-
         End If
+        rpt.SetParameterValue("business", BusinessName)
+        rpt.SetParameterValue("Email", Email)
+        rpt.SetParameterValue("Address", Address)
+        rpt.SetParameterValue("Phone", Telno1)
+        rpt.SetParameterValue("Fax", Fax)
 
         rpt.SetDataSource(ds)
 

@@ -85,7 +85,7 @@ Public Class rptIncome
         Dim ds As New DataSet
         ds = objCon.CRM_Find
         Dim flag As Boolean = False
-        ' Only the first business row is read. With no row, none of the header parameters are set.
+        ' Only the first business row is read. With no row, the header parameters are set empty.
         If ds.Tables(0).Rows.Count > 0 Then
             If IsDBNull(ds.Tables(0).Rows(0)("business_name")) = False Then
                 business = ds.Tables(0).Rows(0)("business_name")
@@ -123,12 +123,12 @@ Public Class rptIncome
             If IsDBNull(ds.Tables(0).Rows(0)("fax_No")) = False Then
                 fax = ds.Tables(0).Rows(0)("fax_No")
             End If
-            rpt.SetParameterValue("business", business)
-            rpt.SetParameterValue("Email", email)
-            rpt.SetParameterValue("Address", address)
-            rpt.SetParameterValue("Phone", phone)
-            rpt.SetParameterValue("Fax", fax)
         End If
+        rpt.SetParameterValue("business", business)
+        rpt.SetParameterValue("Email", email)
+        rpt.SetParameterValue("Address", address)
+        rpt.SetParameterValue("Phone", phone)
+        rpt.SetParameterValue("Fax", fax)
 
 
         rpt.SetDataSource(Me.ds)

@@ -114,8 +114,8 @@ Public Class rptIncomeCar
         busdt = New DataSet
         busdt = objCon.CRM_Find
         cont = False
-        ' Only the first mst_business row is used. With no row, the header parameters are never
-        ' set.
+        ' Only the first mst_business row is used. With no row, the header parameters are set
+        ' empty.
         If busdt.Tables(0).Rows.Count > 0 Then
             If Not IsDBNull(busdt.Tables(0).Rows(0).Item("business_name")) Then
                 busName = busdt.Tables(0).Rows(0).Item("business_name")
@@ -151,12 +151,12 @@ Public Class rptIncomeCar
                 faxNo = busdt.Tables(0).Rows(0).Item("fax_No")
             End If
 
-            rpt.SetParameterValue("business", busName)
-            rpt.SetParameterValue("Email", email)
-            rpt.SetParameterValue("Address", Address)
-            rpt.SetParameterValue("Phone", telNo)
-            rpt.SetParameterValue("Fax", faxNo)
         End If
+        rpt.SetParameterValue("business", busName)
+        rpt.SetParameterValue("Email", email)
+        rpt.SetParameterValue("Address", Address)
+        rpt.SetParameterValue("Phone", telNo)
+        rpt.SetParameterValue("Fax", faxNo)
 
         ' A contract counts when its end date falls in the range, both ends included. Only
         ' positive charges and rows with Del_Flag 'N' are kept. The text box dates go straight

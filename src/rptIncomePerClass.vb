@@ -100,8 +100,8 @@ Public Class rptIncomePerClass
         Dim dsBusiness As New DataSet
         dsBusiness = objCon.CRM_Find
         tel1 = False
-        ' Header parameters are set only when mst_business has a row, and only its first row is
-        ' used.
+        ' Only the first mst_business row is used. With no row, the header parameters are set
+        ' empty.
         If dsBusiness.Tables(0).Rows.Count > 0 Then
             If Not IsDBNull(dsBusiness.Tables(0).Rows(0).Item("business_name")) Then
                 busname = dsBusiness.Tables(0).Rows(0).Item("business_name")
@@ -137,12 +137,12 @@ Public Class rptIncomePerClass
                 Fax = dsBusiness.Tables(0).Rows(0).Item("fax_No")
             End If
 
-            rpt.SetParameterValue("business", busname)
-            rpt.SetParameterValue("Email", Email)
-            rpt.SetParameterValue("Address", Address)
-            rpt.SetParameterValue("Phone", Phone)
-            rpt.SetParameterValue("Fax", Fax)
         End If
+        rpt.SetParameterValue("business", busname)
+        rpt.SetParameterValue("Email", Email)
+        rpt.SetParameterValue("Address", Address)
+        rpt.SetParameterValue("Phone", Phone)
+        rpt.SetParameterValue("Fax", Fax)
         rpt.SetDataSource(ds)
         rpt.DataDefinition.SortFields(0).Field = rpt.Database.Tables("IncomeperClass").Fields("Class")
     End Function

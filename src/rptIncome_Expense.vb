@@ -58,8 +58,8 @@ Public Class rptIncome_Expense
             ' pre records whether strPhone already holds a number, so the next one is joined with
             ' a comma.
             pre = False
-            ' Header parameters are set only when mst_business has a row; columns that are null
-            ' leave their parameter as Nothing.
+            ' Only the first mst_business row is used; with no row, or where a column is null, the
+            ' parameter is set as Nothing.
             If ds.Tables(0).Rows.Count > 0 Then
                 If Not IsDBNull(ds.Tables(0).Rows(0)("business_name")) Then
                     Bus = ds.Tables(0).Rows(0)("business_name")
@@ -95,12 +95,12 @@ Public Class rptIncome_Expense
                     strFax = ds.Tables(0).Rows(0)("fax_No")
                 End If
 
-                rpt.SetParameterValue("business", Bus)
-                rpt.SetParameterValue("Email", Email)
-                rpt.SetParameterValue("Address", Address)
-                rpt.SetParameterValue("Phone", strPhone)
-                rpt.SetParameterValue("Fax", strFax)
             End If
+            rpt.SetParameterValue("business", Bus)
+            rpt.SetParameterValue("Email", Email)
+            rpt.SetParameterValue("Address", Address)
+            rpt.SetParameterValue("Phone", strPhone)
+            rpt.SetParameterValue("Fax", strFax)
             ' "ALL" as car type sets no selection formula, so every row of the table is shown.
             If cboxCar.Text <> "ALL" Then
                 If cboxNumPlate.Text = "ALL" Then

@@ -133,7 +133,7 @@ Public Class rptRentedOut
         Dim c As Boolean = False
 
         ' Only the first mst_business row is used. If there is none, the header parameters are
-        ' never set.
+        ' set empty.
         If ds5.Tables(0).Rows.Count > 0 Then
             If Not IsDBNull(ds5.Tables(0).Rows(0).Item("business_name")) Then
                 bizName = ds5.Tables(0).Rows(0).Item("business_name")
@@ -170,12 +170,12 @@ Public Class rptRentedOut
                 fax = ds5.Tables(0).Rows(0).Item("fax_No")
             End If
 
-            rpt.SetParameterValue("business", bizName)
-            rpt.SetParameterValue("Email", bizEmail)
-            rpt.SetParameterValue("Address", tmp)
-            rpt.SetParameterValue("Phone", phone)
-            rpt.SetParameterValue("Fax", fax)
         End If
+        rpt.SetParameterValue("business", bizName)
+        rpt.SetParameterValue("Email", bizEmail)
+        rpt.SetParameterValue("Address", tmp)
+        rpt.SetParameterValue("Phone", phone)
+        rpt.SetParameterValue("Fax", fax)
 
 
         rpt.SetDataSource(ds)

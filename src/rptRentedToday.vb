@@ -118,8 +118,8 @@ Public Class rptRentedToday
         dst = New DataSet
         dst = objCon.CRM_Find
         hasphone = False
-        ' Header parameters are set only when mst_business has a row, and only the first row is
-        ' used.
+        ' Only the first mst_business row is used. With no row, the header parameters are set
+        ' empty.
         If dst.Tables(0).Rows.Count > 0 Then
             If Not IsDBNull(dst.Tables(0).Rows(0)("business_name")) Then
                 business = CStr(dst.Tables(0).Rows(0)("business_name"))
@@ -155,12 +155,12 @@ Public Class rptRentedToday
             If Not IsDBNull(dst.Tables(0).Rows(0)("fax_No")) Then
                 fax = CStr(dst.Tables(0).Rows(0)("fax_No"))
             End If
-            rpt.SetParameterValue("business", business)
-            rpt.SetParameterValue("Email", email)
-            rpt.SetParameterValue("Address", adr)
-            rpt.SetParameterValue("Phone", phone)
-            rpt.SetParameterValue("Fax", fax)
         End If
+        rpt.SetParameterValue("business", business)
+        rpt.SetParameterValue("Email", email)
+        rpt.SetParameterValue("Address", adr)
+        rpt.SetParameterValue("Phone", phone)
+        rpt.SetParameterValue("Fax", fax)
 
         rpt.SetDataSource(ds)
         ' Both bounds use the same date, so only contracts starting on that day match. Quotes are

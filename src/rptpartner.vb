@@ -115,8 +115,7 @@ Public Class rptpartner
         dsROwner = New DataSet
         dsROwner = objCon.CRM_Find()
         blnphone = False
-        ' Only the first business row is read. With no row, none of the header parameters are set
-        ' here.
+        ' Only the first business row is read. With no row, the header parameters are set empty.
         If dsROwner.Tables(0).Rows.Count > 0 Then
             If IsDBNull(dsROwner.Tables(0).Rows(0)("business_name")) = False Then
                 strbus = CType(dsROwner.Tables(0).Rows(0)("business_name"), String)
@@ -151,12 +150,12 @@ Public Class rptpartner
             If IsDBNull(dsROwner.Tables(0).Rows(0)("fax_No")) = False Then
                 strfax = CType(dsROwner.Tables(0).Rows(0)("fax_No"), String)
             End If
-            rpt.SetParameterValue("business", strbus)
-            rpt.SetParameterValue("Email", strbusEmail)
-            rpt.SetParameterValue("Address", strAddress)
-            rpt.SetParameterValue("Phone", strphone)
-            rpt.SetParameterValue("Fax", strfax)
         End If
+        rpt.SetParameterValue("business", strbus)
+        rpt.SetParameterValue("Email", strbusEmail)
+        rpt.SetParameterValue("Address", strAddress)
+        rpt.SetParameterValue("Phone", strphone)
+        rpt.SetParameterValue("Fax", strfax)
 
         rpt.SetDataSource(ds)
         ' The dates are spliced in as text, so the text boxes must hold dates that the report's

@@ -348,7 +348,7 @@ Partial Public Class Form1
             strClassID = sender.name.split("-").getvalue(1)
             chClass = CChar(strClassID.Substring(0, 1))
             strBookingNumber = strClassID.Substring(1)
-            Me.LoadResource1()
+            Me.LoadAgreementResource()
             Dim nolability As Integer
             Dim strTemp() As String
             path = Application.ExecutablePath

@@ -143,12 +143,12 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Loads default labels, then overrides them with any matching entries from
-    ''' rptStrings.resources in the working directory. If the file is absent, the defaults from f1
+    ''' rptStrings.resources in the working directory. If the file is absent, the defaults from SetAgreementDefaults
     ''' are used unchanged.
     ''' </summary>
-    Public Function LoadResource1()
-        ' f1 must come first. Otherwise it would overwrite the values read from the resource file.
-        f1()
+    Public Function LoadAgreementResource()
+        ' SetAgreementDefaults must come first. Otherwise it would overwrite the values read from the resource file.
+        SetAgreementDefaults()
         Dim valueloadresource As Integer
         valueloadresource = TextToResource.Read("rptStrings")
         Dim myent As DictionaryEntry
@@ -301,7 +301,7 @@ Partial Public Class Form1
     ''' Sets the default text for every report string. The empty strings leave those slots blank
     ''' unless the resource file supplies a value.
     ''' </summary>
-    Public Function f1()
+    Public Function SetAgreementDefaults()
         'value field'
 
         rpheading = "RENTAL AGREEMENT"

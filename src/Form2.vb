@@ -23,7 +23,7 @@ Partial Public Class Form2
     Dim sqlqry As String
     Dim rpt As CRSample
     ''' <summary>
-    ''' Report labels and texts: set to defaults by f1, possibly replaced from rptStrings.resources
+    ''' Report labels and texts: set to defaults by SetAgreementDefaults, possibly replaced from rptStrings.resources
     ''' in LoadResource, then passed to the report by bindReport.
     ''' </summary>
     Dim heading As String
@@ -139,7 +139,7 @@ Partial Public Class Form2
     End Function
 
     ''' <summary>
-    ''' Fills the label fields: defaults from f1 first, then any matching entries from
+    ''' Fills the label fields: defaults from SetAgreementDefaults first, then any matching entries from
     ''' rptStrings.resources.
     ''' </summary>
     Function LoadResource()
@@ -150,9 +150,9 @@ Partial Public Class Form2
         Dim de As DictionaryEntry
         Dim idenum As System.Collections.IDictionaryEnumerator
 
-        ' f1 sets the default strings first. Resource entries only overwrite, so a key missing
+        ' SetAgreementDefaults sets the default strings first. Resource entries only overwrite, so a key missing
         ' from the file, or a missing file, leaves the default in place.
-        f1()
+        SetAgreementDefaults()
 
         TextToResource.Read("rptStrings")
         ' The relative name is resolved against the current working directory, not the executable
@@ -316,7 +316,7 @@ Partial Public Class Form2
 
         ' Parameter names passed below must match the parameter fields defined in CRSample
         ' exactly. class1 and number1 have no resource key, so they always carry the values from
-        ' f1.
+        ' SetAgreementDefaults.
         rpt.SetDataSource(ds)
         rpt.SetParameterValue("heading", heading)
         rpt.SetParameterValue("class", clas)
@@ -443,7 +443,7 @@ Partial Public Class Form2
     ''' supplies a value. Because this overwrites every field, it must run before the resource
     ''' entries are applied.
     ''' </summary>
-    Public Function f1()
+    Public Function SetAgreementDefaults()
 
         heading = "RENTAL AGREEMENT"
         clas = "CLASS"

@@ -446,7 +446,7 @@ Partial Public Class dialogIssueVehicle
 
     'Code to pass params to Report
     Private Sub btnReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReport.Click
-        LoadResource1()
+        LoadAgreementResource()
         path = Application.ExecutablePath
         Dim strarr() As String = Split(path, "\")
         path = Nothing

@@ -5,7 +5,7 @@ Partial Public Class dialogIssueVehicle
     Inherits System.Windows.Forms.Form
 
 #Region "Report Variables to store the World"
-    Public Function f1()
+    Public Function SetAgreementDefaults()
         rpheading = "RENTAL AGREEMENT"
         rpclass1 = "CLASS"
         rpnumber1 = "NUMBER"
@@ -13,7 +13,7 @@ Partial Public Class dialogIssueVehicle
         ' report captions.
         rpclass2 = CStr(chClass)
         ' Throws if strContId is Nothing or empty, so it must hold at least one character before
-        ' f1 runs. The leading character is dropped, e.g. "A123" gives "123".
+        ' SetAgreementDefaults runs. The leading character is dropped, e.g. "A123" gives "123".
         rpnumber2 = strContId.Substring(1)
         rprenter = "NAME OR RENTER"
         rpaddress = "ADDRESS"
@@ -77,10 +77,10 @@ Partial Public Class dialogIssueVehicle
     ''' Rebuilds every caption from the defaults on each call, so earlier resource values never
     ''' linger.
     ''' </summary>
-    Public Function LoadResource1()
+    Public Function LoadAgreementResource()
         ' Defaults are set first so that every caption keeps its built-in text unless the resource
         ' file names it.
-        Call f1()
+        Call SetAgreementDefaults()
         Dim intOK As Integer
         intOK = TextToResource.Read("rptStrings")
         ' The file is looked up by a relative name, so it is resolved against the process's
@@ -215,7 +215,7 @@ Partial Public Class dialogIssueVehicle
                         rpagreement1 = de.Value.ToString
                     Case "RPT1AGREEMENT2"
                         rpagreement2 = de.Value.ToString
-                    ' f1 gives no default for rptDemo or rptDemoDetails, so both stay Nothing
+                    ' SetAgreementDefaults gives no default for rptDemo or rptDemoDetails, so both stay Nothing
                     ' unless the file supplies them.
                     Case "RPTDEMO"
                         rptDemo = de.Value.ToString

@@ -42,7 +42,7 @@ Partial Public Class frmBookingsList
             strClassID = dglist.Item(intSlctRow, 0).ToString
             chClass = strClassID.Substring(0, 1)
             strBookingNumber = strClassID.Substring(1)
-            LoadResource1()
+            LoadAgreementResource()
 
             path = Application.ExecutablePath
             Dim abc() As String
@@ -254,9 +254,9 @@ Partial Public Class frmBookingsList
     End Function
 
 
-    Public Function LoadResource1()
+    Public Function LoadAgreementResource()
 
-        f1()
+        SetAgreementDefaults()
 
         Dim intResult As Integer
         intResult = TextToResource.Read("rptStrings")
@@ -398,7 +398,7 @@ Partial Public Class frmBookingsList
         End If
     End Function
 
-    Public Function f1()
+    Public Function SetAgreementDefaults()
         rpheading = "RENTAL AGREEMENT"
         rpclass1 = "CLASS"
         rpnumber1 = "NUMBER"

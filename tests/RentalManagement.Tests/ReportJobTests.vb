@@ -137,7 +137,7 @@ Public Class ReportJobTests
         End Using
     End Sub
 
-    ' The agreement's report: labels from f1, class and number of the contract, the contract rows
+    ' The agreement's report: labels from SetAgreementDefaults, class and number of the contract, the contract rows
     ' and a selection of that contract.
     Private Shared Sub AssertAgreement(ByVal rpt As CrystalDecisions.CrystalReports.Engine.ReportDocument)
         Assert.Equal({"RENTAL AGREEMENT", "A", "1001"}, {rpt.ParameterValues("heading"), CStr(rpt.ParameterValues("class1")), rpt.ParameterValues("number1")})

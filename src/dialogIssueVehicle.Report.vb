@@ -382,23 +382,23 @@ Partial Public Class dialogIssueVehicle
         objCon.Query = "Select cont_ID from CONTRACT where cont_id like '" & cboxClass.Text.Replace("'", "''") & "%'"
         Dim dsContracts As New DataSet
         dsContracts = objCon.CRM_Find
-        Dim intBiggerNum As Integer
+        Dim intIdNumber As Integer
         ' Starts at zero, so IDs whose numeric part is zero or negative never win the maximum.
-        Dim intSmallerNum As Integer = 0
+        Dim intHighestNum As Integer = 0
         If dsContracts.Tables(0).Rows.Count > 0 Then
             For i As Integer = 0 To dsContracts.Tables(0).Rows.Count - 1
                 ' Every ID that matches the class prefix must be numeric from its second character
                 ' on, or the conversion throws; the one-character slice fits a class code of one
                 ' letter only.
-                intBiggerNum = dsContracts.Tables(0).Rows(i).Item(0).ToString.Substring(1)
-                If intBiggerNum > intSmallerNum Then
-                    intSmallerNum = intBiggerNum
+                intIdNumber = dsContracts.Tables(0).Rows(i).Item(0).ToString.Substring(1)
+                If intIdNumber > intHighestNum Then
+                    intHighestNum = intIdNumber
                 End If
             Next
             ' Once any contract exists for the class, its highest number replaces the configured
             ' start, even when that number is lower. Example: start 100, contracts A7 and A12 give
             ' 12, so the next ID is A13.
-            intStart = intSmallerNum
+            intStart = intHighestNum
         End If
         ' With no contracts yet, numbering begins one past the start value, so start 100 yields
         ' class A's first ID A101.

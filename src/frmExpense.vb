@@ -75,7 +75,7 @@ Public Class frmExpense
             If rbtnCost.Checked Then
                 Dim cost As Decimal
                 If Decimal.TryParse(Trim(search), NumberStyles.Number, CultureInfo.InvariantCulture, cost) Then
-                    strQry = strQry & " AND Expns_Cost = " & CostLiteral(search)
+                    strQry = strQry & " AND Expns_Cost = " & cost.ToString(CultureInfo.InvariantCulture)
                 End If
             End If
             If rbtnExpense.Checked Then

@@ -158,7 +158,6 @@ Partial Public Class Form1
                 Dim mid_dt As DateTime = myDate._date(dtFrom.Month, 1, dtFrom.Year).AddMonths(1)
                 While mid_dt < new_dt
                     If mid_dt.Year = year Then
-                        p = DateDiff(DateInterval.Day, dtFrom, dtTo) + 1
                         Dim mid_num As Int32 = DateDiff(DateInterval.Day, dtFrom, mid_dt)
                         lbl = New Label
                         lbl.Name = cnt.ToString + "-" + Cont_Id + "-B"
@@ -173,7 +172,6 @@ Partial Public Class Form1
                         lbl.Left = intLeftPad + 1 - (mid_num) * (intSize + 1)
                         lbl.Height = intSize - 2
                         lbl.Width = (intSize + 1) * p - 2
-                        pnlMonth = New Panel
                         pnlMonth = requestMonthTab(mid_dt)
                         pnlMonth.Controls.Add(lbl)
                         lbl.BringToFront()

@@ -19,7 +19,7 @@ Partial Public Class Form1
         Dim pnlColor, fontColor As Color
         Dim c As Control
         Dim sDt As Date
-        sDt = CDate(CStr(monthTab.SelectedIndex + 1) & "/01/" & year.ToString)
+        sDt = myDate._date(monthTab.SelectedIndex + 1, 1, year)
         pnl = requestMonthTab(sDt)
         For Each c In pnl.Controls
             If TypeOf (c) Is Label Then

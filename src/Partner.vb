@@ -207,8 +207,8 @@ Public Class Partner
         If count = 0 Then
             int = 1
         Else
-            ' Takes the last row as the highest ID, which depends on the "order by prtnr_Id" in
-            ' the query that filled ds.
+            ' Takes the last row as the highest ID, which depends on the "order by Len(prtnr_Id),
+            ' prtnr_Id" in the query that filled ds.
             strTemp = ds.Tables(0).Rows(count - 1)(0)
             strTemp = strTemp.Substring(3)
 
@@ -390,7 +390,7 @@ Public Class Partner
                 objCon = New connect
                 ' Has no Del_Flag filter, so IDs of partners marked deleted still count and are
                 ' not handed out again.
-                objCon.Query = " Select prtnr_ID from MST_PARTNER where Business_ID = '" & strID & "' order by prtnr_Id"
+                objCon.Query = " Select prtnr_ID from MST_PARTNER where Business_ID = '" & strID & "' order by Len(prtnr_Id), prtnr_Id"
                 ds = New DataSet
                 ds = objCon.CRM_Find()
                 StrP_ID = "PRT"

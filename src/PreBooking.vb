@@ -92,7 +92,7 @@ Public Class PreBooking
         objCon.Query = "Select Business_Id from MST_Business "
         ds = New DataSet()
         ds = objCon.CRM_Find
-        If ds.Tables(0).Rows.Count > 1 Then
+        If ds.Tables(0).Rows.Count > 0 Then
             strBusinessID = ds.Tables(0).Rows(0).Item(0)
         End If
 
@@ -251,7 +251,7 @@ Public Class PreBooking
             If validflag = True Then
 
                 'Read the Details from PreBooking table 
-                objCon.Query = "Select PreBook_ID from PRE_BOOKING where Business_ID = '" + strBusinessID + "' order by PreBook_ID"
+                objCon.Query = "Select PreBook_ID from PRE_BOOKING where Business_ID = '" + strBusinessID + "' order by Len(PreBook_ID), PreBook_ID"
 
                 ds = New DataSet()
                 ds = objCon.CRM_Find()
@@ -261,7 +261,7 @@ Public Class PreBooking
                 strPreBookId += IDString(ds.Tables(0).Rows.Count, 3)
 
                 'Read the Details from Customer table 
-                objCon.Query = "Select Cust_ID from CUSTOMER where Business_ID = '" + strBusinessID + "' order by Cust_ID"
+                objCon.Query = "Select Cust_ID from CUSTOMER where Business_ID = '" + strBusinessID + "' order by Len(Cust_ID), Cust_ID"
                 ds = New DataSet()
                 ds = objCon.CRM_Find()
 

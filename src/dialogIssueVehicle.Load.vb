@@ -21,7 +21,7 @@ Partial Public Class dialogIssueVehicle
             'assign CustID for New Customer
             objCon = New connect
             ds = New DataSet
-            objCon.Query = " select Cust_Id from customer order by Cust_Id"
+            objCon.Query = " select Cust_Id from customer order by Len(Cust_Id), Cust_Id"
             ds = objCon.CRM_Find
             Dim iCustID As Object = "CID"
             ' The new ID is "CID" followed by IDString of the number of rows in customer. For

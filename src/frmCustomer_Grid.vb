@@ -167,7 +167,7 @@ Public Class frmCustomer_Grid
                 objCtrl.Text = ""
             End If
         Next
-        objCon.Query = "Select Cust_ID from CUSTOMER order by Cust_ID"
+        objCon.Query = "Select Cust_ID from CUSTOMER order by Len(Cust_ID), Cust_ID"
         ds = New DataSet
         ds = objCon.CRM_Find
         strCustId = "CID"

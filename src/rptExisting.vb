@@ -84,6 +84,7 @@ Public Class rptExisting
                      " PRE_BOOKING.PreBook_Date ASC "
         objCon = New connect()
         objCon.Query = sqlqry
+        ds = objCon.CRM_Find
 
         rpt = New CRPreBooking()
 

@@ -85,6 +85,7 @@ Public Class rptExpenses
         sqlqry = " SELECT DTL_EXPENSE.Expns_Date,DTL_EXPENSE.Expns_Type,DTL_EXPENSE.Expns_Subtype, DTL_EXPENSE.Expns_Cost,DTL_EXPENSE.Car_Num_Plate,MST_CAR.Car_Type FROM  DTL_EXPENSE DTL_EXPENSE INNER JOIN MST_CAR MST_CAR ON  DTL_EXPENSE.Business_ID = MST_CAR.Business_ID AND  DTL_EXPENSE.Car_Num_Plate = MST_CAR.Car_Num_Plate "
         objCon = New connect
         objCon.Query = sqlqry
+        ds = objCon.CRM_Find
 
         rpt = New CRExpense
 

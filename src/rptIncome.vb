@@ -73,6 +73,7 @@ Public Class rptIncome
 
         objCon = New connect
         objCon.Query = sqlqry
+        Me.ds = objCon.CRM_Find
         rpt = New CRIncomes
         ' The report tables are pointed at the database beside the executable. This relies on the
         ' Load handler having set path before the first preview or print.

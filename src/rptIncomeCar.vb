@@ -89,6 +89,7 @@ Public Class rptIncomeCar
         sqlqry = " SELECT CONTRACT.Cont_Start,CONTRACT.Cont_end,CONTRACT.Total_Charge,MST_CAR.Car_Num_Plate, MST_CAR.Car_Type FROM CONTRACT CONTRACT INNER JOIN MST_CAR MST_CAR ON  CONTRACT.Business_ID = MST_CAR.Business_ID AND CONTRACT.Car_Num_Plate =  MST_CAR.Car_Num_Plate  "
         objCon = New connect
         objCon.Query = sqlqry
+        ds = objCon.CRM_Find
 
         rpt = New CRIncomePerCar
 

@@ -1,6 +1,6 @@
 ' Stand-in for the Jet OLE DB provider (System.Data.OleDb), which Mono does not implement. It hands
 ' each call on to SQLite through Mono.Data.Sqlite and has only the members connect.vb uses. What it
-' keeps of Jet: the file named by "Data Source" must exist, CDate(text) is an SQL function, and text
+' keeps of Jet: the file named by "Data Source" must exist, CDate(text) and Len(text) are SQL functions, and text
 ' written into a date column is stored as a date. Every date is stored as the text
 ' 'yyyy-MM-dd HH:mm:ss', so dates compare and sort as text.
 Imports System.Collections.Generic
@@ -14,6 +14,7 @@ Namespace Global.System.Data.OleDb
 
         Shared Sub New()
             SqliteFunction.RegisterFunction(GetType(CDateFunction))
+            SqliteFunction.RegisterFunction(GetType(LenFunction))
         End Sub
 
         ' Only the Data Source value is used, e.g. "Provider=...;Data Source='/app/DB_CRM.mdb'".
@@ -127,6 +128,17 @@ Namespace Global.System.Data.OleDb
                 ' statement as Jet did; a thrown one would cross SQLite's native code.
                 Return ex
             End Try
+        End Function
+    End Class
+
+    ' The SQL function Len(text): the number of characters in the text. Null gives null.
+    <SqliteFunction(Name:="Len", Arguments:=1, FuncType:=FunctionType.Scalar)>
+    Friend Class LenFunction
+        Inherits SqliteFunction
+
+        Public Overrides Function Invoke(ByVal args() As Object) As Object
+            If TypeOf args(0) Is DBNull Then Return DBNull.Value
+            Return CStr(args(0)).Length
         End Function
     End Class
 End Namespace

@@ -135,6 +135,20 @@ Public Class AdminJobTests
         End Using
     End Sub
 
+    ' On a fresh database holding rows: Insert, the fields, then Save; an error box from the save
+    ' is answered too.
+    Private Shared Sub InsertAndSave(Of T As {Form, New})(ByVal rows() As String, ByVal fill As Action(Of T))
+        FreshDatabase(rows)
+        Using form As New T
+            form.Show()
+            Handle(form, "btnInsert_Click")
+            fill(form)
+            Dim answers As Timer = Answer(Ok, Ok)
+            Handle(form, "btnSave_Click")
+            answers.Stop()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub PartnerInsertEditFindDelete()
         FreshDatabase()
@@ -172,6 +186,13 @@ Public Class AdminJobTests
             Assert.Equal("Y", Scalar("SELECT Del_Flag FROM MST_PARTNER WHERE prtnr_ID = 'PRT002'"))
             Assert.Equal("Ann", p.txtName.Text)
         End Using
+        ' Past PRT999 the next ID follows PRT1000.
+        InsertAndSave(Of Partner)({"INSERT INTO MST_PARTNER (Business_ID, prtnr_ID, prtnr_Name, prtnr_Commisn, Del_Flag) VALUES ('CRM001', 'PRT999', 'Cy', 5, 'N')",
+                                   "INSERT INTO MST_PARTNER (Business_ID, prtnr_ID, prtnr_Name, prtnr_Commisn, Del_Flag) VALUES ('CRM001', 'PRT1000', 'Di', 5, 'N')"},
+                                  Sub(p)
+                                      p.txtName.Text = "Ed" : p.txtCommission.Text = "5"
+                                  End Sub)
+        Assert.Equal("Ed", Scalar("SELECT prtnr_Name FROM MST_PARTNER WHERE prtnr_ID = 'PRT1001'"))
     End Sub
 
     <Fact>
@@ -205,6 +226,13 @@ Public Class AdminJobTests
             Handle(c, "btnDelete_Click")
             Assert.Equal({"N", "Y"}, Rows("SELECT Del_Flag FROM CUSTOMER ORDER BY Cust_ID").Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
         End Using
+        ' Past CID9999 the next ID follows CID10000.
+        InsertAndSave(Of frmCustomer_Grid)({"INSERT INTO CUSTOMER (Business_ID, Cust_ID, Cust_Name) VALUES ('CRM001', 'CID9999', 'Bo')",
+                                            "INSERT INTO CUSTOMER (Business_ID, Cust_ID, Cust_Name) VALUES ('CRM001', 'CID10000', 'Cy')"},
+                                           Sub(c)
+                                               c.txtName.Text = "Di" : c.txtPhone.Text = "777"
+                                           End Sub)
+        Assert.Equal("Di", Scalar("SELECT Cust_Name FROM CUSTOMER WHERE Cust_ID = 'CID10001'"))
     End Sub
 
     <Fact>

@@ -388,7 +388,12 @@ Public Class BookingJobTests
         Shown.Clear()
         Using main As New Form1
             main.Show()
+            ' Under a day-first date setting the booking's own month is recoloured.
+            Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
             Dim label As Label = Click(main)
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+            Assert.Equal(Drawing.Color.Thistle, label.BackColor)
             Assert.True(main.ToolBar1.Buttons(4).Enabled AndAlso main.ToolBar1.Buttons(7).Enabled AndAlso main.miCutReservation.Enabled AndAlso main.miDeleteReservation.Enabled)
             Raise(label, "MouseHover", EventArgs.Empty)
             Assert.StartsWith("Booking person: Al Start Date: " & Day1.ToString, main.StatusBar1.Panels(1).Text)

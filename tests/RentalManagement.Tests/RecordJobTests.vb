@@ -10,7 +10,7 @@ Public Class RecordJobTests
 
     <Fact>
     Public Sub PreBookingInsertEditDelete()
-        FreshDatabase("INSERT INTO MST_CAR (Business_ID, Car_Num_Plate, Car_Type, Del_Flag) VALUES ('CRM001', 'X1', 'Van', 'N')")
+        FreshDatabase("INSERT INTO MST_CAR (Business_ID, Car_Num_Plate, Car_Type, Del_Flag) VALUES ('CRM001', 'X1', 'Van', 'N')", "UPDATE MST_BUSINESS SET Business_ID = 'CRM002'")
         Dim start As Date = Date.Today.AddDays(2)
         Dim joined As String = "SELECT b.PreBook_ID, b.PreBook_End, c.Cust_ID, c.Cust_Name FROM PRE_BOOKING b, CUSTOMER c WHERE c.Cust_ID = b.Cust_ID"
         Using form As New PreBooking
@@ -29,6 +29,7 @@ Public Class RecordJobTests
             Dim saved As DataRow = Rows(joined)(0)
             Assert.Equal("PBN0001", saved(0))
             Assert.Equal("CID0001", saved(2))
+            Assert.Equal("CRM002", Scalar("SELECT Business_ID FROM PRE_BOOKING"))
 
             form.dtpTime.Value = Date.Today
             form.dgPreBooking.CurrentRowIndex = 0

@@ -59,6 +59,7 @@ Public Class ReportJobTests
             Assert.Contains(If(formType Is GetType(rptExisting), "12/04/2026", "12/3/2026"), CStr(rpt.ParameterValues("heading")))
             Assert.Equal({"Car Rental", "a@b.c", "555,777"}, {rpt.ParameterValues("business"), rpt.ParameterValues("Email"), rpt.ParameterValues("Phone")})
             Assert.Contains(formula, rpt.RecordSelectionFormula & "")
+            Assert.NotNull(rpt.DataSource)
             AssertPrints(f)
         End Using
     End Sub

@@ -1,8 +1,8 @@
 ' Stand-in for the Jet OLE DB provider (System.Data.OleDb), which Mono does not implement. It hands
 ' each call on to SQLite through Mono.Data.Sqlite and has only the members connect.vb uses. What it
-' keeps of Jet: the file named by "Data Source" must exist, CDate(text) and Len(text) are SQL functions, and text
-' written into a date column is stored as a date. Every date is stored as the text
-' 'yyyy-MM-dd HH:mm:ss', so dates compare and sort as text.
+' keeps of Jet: the file named by "Data Source" must exist, CDate(text) and Len(text) are SQL
+' functions, and text written into a date column is stored as a date. Every date is stored as the
+' text 'yyyy-MM-dd HH:mm:ss', so dates compare and sort as text.
 Imports System.Collections.Generic
 Imports System.Data.Common
 Imports System.Globalization
